@@ -1,0 +1,52 @@
+Partial Class F1Principal
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents AssistenteDeAVistaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AssistenteDeFuturoToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeResultadosDeCOMUNSToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DeResultadosDeDAYTRADEToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolNovo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolAbrir As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolFechar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolPendencias As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolSuaconta As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolPosIni As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolPrejuizo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolBOVESPA As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolBMF As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolCustos As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolIRrecolhi As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolLembrete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolAdequar As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolAlterarDt As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolAssistente As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolResultados As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolCarteira As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolRelOper As System.Windows.Forms.ToolStripButton
+    Friend WithEvents RelacaoDeTodasAsOperacoesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PanelTer As System.Windows.Forms.Panel
+    Friend WithEvents LbChave As System.Windows.Forms.Label
+    Friend WithEvents TBoxMarque As System.Windows.Forms.Label
+    Friend WithEvents RBLiEAceito As System.Windows.Forms.RadioButton
+    Friend WithEvents RBNaoAceito As System.Windows.Forms.RadioButton
+    Friend WithEvents TBTermo As System.Windows.Forms.TextBox
+    Friend WithEvents UmResumoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PendênciasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripLabel2 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripLabel3 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripLabel4 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripLabel5 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents SobreTaltaZoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UmResumoDoProgramaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents pd1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents ToolImprimir As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ImprimirApuraçãoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PanelIMP As System.Windows.Forms.Panel
+    Friend WithEvents btnFechaP As System.Windows.Forms.Button
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+End Class

@@ -1,0 +1,50 @@
+Partial Public Class F3NCorretagem
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents CBoxDC3 As System.Windows.Forms.ComboBox
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents LbExemplo As System.Windows.Forms.Label
+    Friend WithEvents LBVrLiqNota As System.Windows.Forms.Label
+    Friend WithEvents TBoxVrTOp As System.Windows.Forms.TextBox
+    Friend WithEvents CBoxD4 As System.Windows.Forms.ComboBox
+    Friend WithEvents CBoxD7 As System.Windows.Forms.ComboBox
+    Friend WithEvents CBoxD5 As System.Windows.Forms.ComboBox
+    Friend WithEvents CBoxDC6 As System.Windows.Forms.ComboBox
+    Friend WithEvents btnSalvarNota As System.Windows.Forms.Button
+    Friend WithEvents TBcontrole As System.Windows.Forms.TextBox
+    Friend WithEvents TBoxTDesp As System.Windows.Forms.TextBox
+    Friend WithEvents LbDiferenca As System.Windows.Forms.Label
+    Friend WithEvents PaComoFa As System.Windows.Forms.Panel
+    Friend WithEvents lbTodos As System.Windows.Forms.Label
+    Friend WithEvents lbComoC2 As System.Windows.Forms.Label
+    Friend WithEvents lbOQueE As System.Windows.Forms.Label
+    Friend WithEvents lbOProgr As System.Windows.Forms.Label
+    Friend WithEvents btnClique As System.Windows.Forms.Button
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents btnAlterar As System.Windows.Forms.Button
+    Friend WithEvents lbNotasSalvas As System.Windows.Forms.Label
+    Friend WithEvents btnDeletar As System.Windows.Forms.Button
+    Friend WithEvents CBoxNNot As System.Windows.Forms.ComboBox
+    Friend WithEvents btnSEL As System.Windows.Forms.Button
+    Friend WithEvents DGV As System.Windows.Forms.DataGridView
+    Friend WithEvents btnVerde As System.Windows.Forms.Button
+    Friend WithEvents btnItemAtivo As System.Windows.Forms.Button
+    Friend WithEvents TBAno As System.Windows.Forms.TextBox
+    Friend WithEvents TBMes As System.Windows.Forms.TextBox
+    Friend WithEvents TBDia As System.Windows.Forms.TextBox
+    Friend WithEvents LbDtdma As System.Windows.Forms.Label
+    Friend WithEvents LbPrazo As System.Windows.Forms.Label
+    Friend WithEvents LbAviso1 As System.Windows.Forms.Label
+    Friend WithEvents LbEAqui As System.Windows.Forms.Label
+    Friend WithEvents PanelOpen As System.Windows.Forms.Panel
+    Friend WithEvents Lb1 As System.Windows.Forms.Label
+    Friend WithEvents DGVOpen As System.Windows.Forms.DataGridView
+    Friend WithEvents btnTermos As System.Windows.Forms.Button
+    Friend WithEvents LbAviso2 As System.Windows.Forms.Label
+    Friend WithEvents btnFechaT As System.Windows.Forms.Button
+    Friend WithEvents btn2 As System.Windows.Forms.Button
+    Friend WithEvents btn1 As System.Windows.Forms.Button
+    Friend WithEvents btnOpcoes As System.Windows.Forms.Button
+    Friend WithEvents btnAcoes As System.Windows.Forms.Button
+    Friend WithEvents LbAviso As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,52 @@
+Partial Class F3NCorretagem
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnRegistros As System.Windows.Forms.Button
+    Friend WithEvents LbPisca As System.Windows.Forms.Label
+    Friend WithEvents btnEsq As System.Windows.Forms.Button
+    Friend WithEvents btnDir As System.Windows.Forms.Button
+    Friend WithEvents LbPosicao As System.Windows.Forms.Label
+    Friend WithEvents btn3 As System.Windows.Forms.Button
+    Friend WithEvents LbNumOP As System.Windows.Forms.Label
+    Friend WithEvents LbD As System.Windows.Forms.Label
+    Friend WithEvents LbAviso3 As System.Windows.Forms.Label
+    Friend WithEvents btnFechar As System.Windows.Forms.Button
+    Friend WithEvents LbControle As System.Windows.Forms.Label
+    Friend WithEvents LbNtViol As System.Windows.Forms.Label
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents LbRelacao As System.Windows.Forms.Label
+    Friend WithEvents LbSelecione As System.Windows.Forms.Label
+    Friend WithEvents CBoxPossivel As System.Windows.Forms.ComboBox
+    Friend WithEvents btnMudar As System.Windows.Forms.Button
+    Friend WithEvents LbLiquida As System.Windows.Forms.Label
+    Friend WithEvents btnAssistente As System.Windows.Forms.Button
+    Friend WithEvents btnFuturo As System.Windows.Forms.Button
+    Friend WithEvents btn4 As System.Windows.Forms.Button
+    Friend WithEvents lbMerca As System.Windows.Forms.Label
+    Friend WithEvents LbParaAl As System.Windows.Forms.Label
+    Friend WithEvents btnRelacao As System.Windows.Forms.Button
+    Friend WithEvents btnFechaP As System.Windows.Forms.Button
+    Friend WithEvents LbSeOPro As System.Windows.Forms.Label
+    Friend WithEvents btnApura As System.Windows.Forms.Button
+    Friend WithEvents LbEsteRo As System.Windows.Forms.Label
+    Friend WithEvents btnParaQ As System.Windows.Forms.Button
+    Friend WithEvents LbParaQ As System.Windows.Forms.Label
+    Friend WithEvents LbNumNot As System.Windows.Forms.Label
+    Friend WithEvents btnVerLinha As System.Windows.Forms.Button
+    Friend WithEvents PaLinhas As System.Windows.Forms.Panel
+    Friend WithEvents btnFecPa As System.Windows.Forms.Button
+    Friend WithEvents LbOConte As System.Windows.Forms.Label
+    Friend WithEvents LbNumero As System.Windows.Forms.Label
+    Friend WithEvents LBLinha As System.Windows.Forms.ListBox
+    Friend WithEvents btnBMF As System.Windows.Forms.Button
+    Friend WithEvents btAnalis As System.Windows.Forms.Button
+    Friend WithEvents lbDica As System.Windows.Forms.Label
+    Friend WithEvents lbVermelho As System.Windows.Forms.Label
+    Friend WithEvents btnDica As System.Windows.Forms.Button
+    Friend WithEvents LbDica2 As System.Windows.Forms.Label
+    Friend WithEvents TBoxDC As System.Windows.Forms.TextBox
+    Friend WithEvents CB_Day As System.Windows.Forms.ComboBox
+    Friend WithEvents CB_ItemAt As System.Windows.Forms.ComboBox
+    Friend WithEvents CB_Prazo As System.Windows.Forms.ComboBox
+    Friend WithEvents CB_TipoM As System.Windows.Forms.ComboBox
+End Class

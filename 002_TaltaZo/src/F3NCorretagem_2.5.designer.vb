@@ -1,0 +1,4 @@
+Partial Class F3NCorretagem_2
+    Inherits System.Windows.Forms.Form
+
+End Class
