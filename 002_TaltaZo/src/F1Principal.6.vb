@@ -15,10 +15,9 @@ Partial Public Class F1Principal
         Dim q, sOPmes1, sOPmes2, sOSt1, sOSt2 As String
         Dim strTexto1, strTexto2, strTexto3, strTexto4, sInves, sInvest As String
         Dim resp1 As Windows.Forms.DialogResult
-        ' GetDirectories returns full paths, so the exclusion compares the whole path. Every other
-        ' folder counts as an investor folder.
+        ' The exclusion compares the folder's name. Every other folder counts as an investor folder.
         For Each i As String In System.IO.Directory.GetDirectories("C:\TaltaZo\")
-            If i <> "C:\TaltaZo\Application Files" Then e = e + 1 ' conta o nº de pastas do investidor
+            If IO.Path.GetFileName(i) <> "Application Files" Then e = e + 1 ' conta o nº de pastas do investidor
         Next
         ' With no investor folder there is nothing to open, so the method returns before any
         ' dialog.

@@ -482,7 +482,7 @@ Partial Public Class F1Principal
             Dim arrayOfDirectories() As String
             arrayOfDirectories = Directory.GetDirectories("C:\TaltaZo\")
             For Each directoryName In arrayOfDirectories
-                If directoryName = "C:\TaltaZo\Application Files" Then
+                If Path.GetFileName(directoryName) = "Application Files" Then
                 Else
                     i2 = i2 + 1
                 End If

@@ -334,7 +334,7 @@ Partial Public Class F3NCorretagem_2
                                              "e selecione o arquivo com as operações que deseja filtrar. ", _
                  MsgBoxStyle.Information, "Informe o caminho do arquivo desejado") : Exit Sub
         ' Only the last four characters of the path are compared with ".txt".
-        If Right(TBoxArquivo.Text, 4) <> ".txt" Then MsgBox("Somente para arquivos de TEXTO, com extensão .txt " & vbCrLf & vbCrLf & _
+        If Strings.Right(TBoxArquivo.Text, 4) <> ".txt" Then MsgBox("Somente para arquivos de TEXTO, com extensão .txt " & vbCrLf & vbCrLf & _
                                              "Não abre para Excel.", _
                  MsgBoxStyle.Information, "Este não é arquivo de TEXTO") : Exit Sub
         sProcura = "NUMERO DA NOTA"

@@ -117,7 +117,7 @@ Partial Public Class F3NCorretagem_2
 
                 If sContrNum = "não" Then
                     Me.LbPosicao.Text = CStr(iCntNtFu) & "  notas"
-                    MsgBox("Selecione uma nota de corretagem.  ", MsgBoxStyle.OkOnly Or MsgBoxStyle.None, "Não achou a nota " & CBoxNNot.Text)
+                    MsgBox("Selecione uma nota de corretagem.  ", MsgBoxStyle.OkOnly, "Não achou a nota " & CBoxNNot.Text)
                     Me.CBoxNNot.DroppedDown = True
                     Me.CBoxNNot.Focus()
                     Exit Sub

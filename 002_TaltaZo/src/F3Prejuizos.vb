@@ -162,8 +162,8 @@ Public Class F3Prejuizos
         Else
             If strErro = "Os Prejuízos a Compensar foram importados com sucesso. " Then
                 TBComum.Text = tbLPrejI.Rows(0).Item(0).ToString
-                TBDayTrade.Text = tbLPrejI(0).Item(1).ToString
-                TBFII.Text = tbLPrejI(0).Item(2).ToString
+                TBDayTrade.Text = tbLPrejI.Rows(0).Item(1).ToString
+                TBFII.Text = tbLPrejI.Rows(0).Item(2).ToString
                 MsgBox(strErro, , "Prejuízos a Compensar")
             Else
                 TBComum.Text = "0,00"

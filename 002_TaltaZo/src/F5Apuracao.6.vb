@@ -283,7 +283,7 @@ Partial Public Class F5Apuracao
                         If tbReali2.Rows(ic)(l).ToString <> "" Then
                             Select Case l
                                 Case 3
-                                    If Left(tbReali2.Rows(ic).Item(2).ToString, 3) = "FII" Then
+                                    If Strings.Left(tbReali2.Rows(ic).Item(2).ToString, 3) = "FII" Then
                                         ' Amounts are kept as text formatted with "###,###,##0.00"
                                         ' and read back with CDbl. Both use the current culture,
                                         ' and each target cell must already hold a number, since
@@ -323,7 +323,7 @@ Partial Public Class F5Apuracao
                                            CDbl(tbResuSF.Rows(iC1).Item(1)) + _
                                            CDbl(tbResuSF.Rows(iC1).Item(2)), "###,###,##0.00")
                                 Case 10
-                                    If Left(tbReali2.Rows(ic).Item(2).ToString, 3) = "FII" Then
+                                    If Strings.Left(tbReali2.Rows(ic).Item(2).ToString, 3) = "FII" Then
                                         tbFIIFun.Rows(iC1)(1) = Format(CDbl(tbFIIFun.Rows(iC1)(1)) + _
                                               CDbl(tbReali2.Rows(ic).Item(10)), "###,###,##0.00")
                                     Else
@@ -381,7 +381,7 @@ Partial Public Class F5Apuracao
                                 If tbOper2.Rows(z).Item(1).ToString = "V" AndAlso tbOper2.Rows(z).Item(5).ToString = "C" Then
                                     sTCV = tbOper2.Rows(z).Item(2).ToString
                                     If sTCV = "VISTA" Or sTCV = "FRACIONARIO" Then
-                                        If Left(tbOper2.Rows(z).Item(4).ToString, 3) <> "FII" Then
+                                        If Strings.Left(tbOper2.Rows(z).Item(4).ToString, 3) <> "FII" Then
                                             dValor = dValor + CDbl(tbOper2.Rows(z).Item(7))
                                         End If
                                     End If

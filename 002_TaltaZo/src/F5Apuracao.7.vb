@@ -91,7 +91,7 @@ Partial Public Class F5Apuracao
 
         Select Case sTpMerca
             Case "VISTA"
-                If Left(sOper(4), 3) = "FII" Then
+                If Strings.Left(sOper(4), 3) = "FII" Then
                     dFII = dFII + Math.Abs(CDbl(sOper(7)))
                 Else
                     If sOper(5) = "D" Then
@@ -156,7 +156,7 @@ Partial Public Class F5Apuracao
             iQtTot = iQtAtual + iQtOper
             dValTot = dValAtua + dValOper
 
-            Dim sTicker As String = Left(sOper(4), 2)
+            Dim sTicker As String = Strings.Left(sOper(4), 2)
 
             ' Futures, except tickers starting with "O ", accumulate quantity and value. The
             ' result is realized only when the quantity returns to zero.
@@ -182,7 +182,7 @@ Partial Public Class F5Apuracao
 
                         ' The three-letter ticker prefix picks which tbReali2 column receives the
                         ' result.
-                        Select Case Left(sOper(4), 3)
+                        Select Case Strings.Left(sOper(4), 3)
                             Case sSete1
                                 tbReali2.Rows.Add(sOper(10), sOper(0), sOper(4), "", "", "", "", "", "", "", "", "", tbPosFin.Rows(iPosOpFin).Item(5).ToString, "", "")
                             Case sSete2
@@ -194,7 +194,7 @@ Partial Public Class F5Apuracao
                     Else
                         tbRealiz.Rows.Add(sOper(10), sOper(0), sOper(4), "", "", "", tbPosFin.Rows(iPosOpFin).Item(5).ToString, "", "", "", "")
 
-                        Select Case Left(sOper(4), 3)
+                        Select Case Strings.Left(sOper(4), 3)
                             Case sSete1
                                 tbReali2.Rows.Add(sOper(10), sOper(0), sOper(4), "", "", "", tbPosFin.Rows(iPosOpFin).Item(5).ToString, "", "", "", "", "", "", "", "")
                             Case sSete2
