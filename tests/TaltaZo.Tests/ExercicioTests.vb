@@ -1,0 +1,47 @@
+Imports System.IO
+
+Public Class ExercicioTests
+    Private Shared ReadOnly Ano As String = CStr(Today.Year - 1)
+
+    ''' <summary>A second start, with the terms accepted, and a new exercise of Fulano for last year.</summary>
+    Friend Shared Function AbrirNovo(Optional ByVal nome As String = "Fulano") As TaltaZo.F1Principal
+        Programa.NovaUnidade()
+        Modais.Responder()
+        Programa.Iniciar().RBLiEAceito.Checked = True
+        Dim f = Programa.Iniciar()
+        f.NovoExerc_ToolStripMenuItem.PerformClick()
+        Dim novo = TaltaZo.My.MyProject.Forms.F2Novo
+        novo.CBoxNome.Text = nome
+        novo.CBoxAno.Text = Ano
+        novo.RadioButton1.Checked = True
+        novo.btnCriarArquivoDeTrabalho.PerformClick()
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub Novo_Fechar_e_Abrir_o_exercicio()
+        Dim f = AbrirNovo()
+        Dim pasta As String = Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", Ano)
+        Assert.True(File.Exists(Path.Combine(pasta, "Fulano_" & Ano & ".xml")))
+        Assert.True(File.Exists(Path.Combine(pasta, "aa_Backup_de_Fulano_" & Ano & ".xml")))
+        Assert.Contains("Fulano_" & Ano, f.Lb_Ex_Aberto.Text)
+
+        f.Fechar_ToolStripMenuItem.PerformClick()
+        Assert.Contains("nenhum", f.Lb_Ex_Aberto.Text)
+
+        Modais.Responder(DialogResult.OK, Path.Combine(pasta, "Fulano_" & Ano & ".xml"))
+        f.Abrir_ToolStripMenutem2.PerformClick()
+        Assert.Contains("Fulano_" & Ano, f.Lb_Ex_Aberto.Text)
+        Assert.Equal("Fulano_" & Ano & ".xml", TaltaZo.Module1.ArqSelec)
+    End Sub
+
+    <Fact>
+    Public Sub Abrir_sem_pasta_de_investidor_avisa()
+        Programa.NovaUnidade()
+        Modais.Responder()
+        Programa.Iniciar().RBLiEAceito.Checked = True
+        Dim f = Programa.Iniciar()
+        f.Abrir_ToolStripMenutem2.PerformClick()
+        Assert.Contains("Não há pasta de investidor", Modais.Mensagens.Single())
+    End Sub
+End Class

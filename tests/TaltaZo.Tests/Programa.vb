@@ -1,0 +1,32 @@
+Imports System.IO
+
+''' <summary>Starts the program in the test process as a user's new start would find it.</summary>
+Public Module Programa
+    Private ReadOnly instalacao As String = Environment.GetEnvironmentVariable("DRIVE_C")
+
+    ''' <summary>A new, empty drive C: holding only the install that stubs/run laid out.</summary>
+    Public Function NovaUnidade() As String
+        Dim c As String = Path.Combine(Path.GetTempPath(), "taltazo-" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(c, "TaltaZo", "Application Files"))
+        For Each f In {"TaltaZo.application", "setup.exe"}
+            File.Copy(Path.Combine(instalacao, "TaltaZo", f), Path.Combine(c, "TaltaZo", f))
+        Next
+        Environment.SetEnvironmentVariable("DRIVE_C", c)
+        Return Path.Combine(c, "TaltaZo")
+    End Function
+
+    ''' <summary>
+    ''' Closes every window, gives Module1 its start values again, as a new process has them, and
+    ''' shows the start form, whose Load runs as at a user's start.
+    ''' </summary>
+    Public Function Iniciar() As TaltaZo.F1Principal
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            f.Dispose()
+        Next
+        GetType(TaltaZo.F1Principal).Assembly.GetType("TaltaZo.Module1").TypeInitializer.Invoke(Nothing, Nothing)
+        Dim principal As TaltaZo.F1Principal = TaltaZo.My.MyProject.Forms.F1Principal
+        principal.Show()
+        Application.DoEvents()
+        Return principal
+    End Function
+End Module
