@@ -15,6 +15,7 @@ Public Class ExercicioTests
         novo.CBoxAno.Text = Ano
         novo.RadioButton1.Checked = True
         novo.btnCriarArquivoDeTrabalho.PerformClick()
+        novo.Close()
         Return f
     End Function
 

@@ -8,7 +8,7 @@ Public Module Modais
     ''' <summary>The texts of the message boxes answered since the last Responder.</summary>
     Public ReadOnly Mensagens As New List(Of String)
     Private ReadOnly respostas As New Queue(Of Object)
-    Private ReadOnly vistas As New HashSet(Of Form)
+    Private ReadOnly vistas As New Dictionary(Of Form, Object)
     Private WithEvents relogio As Timer
 
     ''' <summary>
@@ -39,16 +39,25 @@ Public Module Modais
     End Function
 
     Private Sub relogio_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles relogio.Tick
+        For Each fechada In vistas.Keys.Where(Function(x) x.IsDisposed OrElse Not x.Visible).ToList()
+            vistas.Remove(fechada)
+        Next
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If Not f.Visible OrElse Not f.Modal OrElse vistas.Contains(f) Then Continue For
-            vistas.Add(f)
+            If Not f.Visible OrElse Not f.Modal Then Continue For
             Dim dono As Object = Campo(f, "owner")
+            If TypeOf dono Is FileDialog Then
+                ' A file dialog may still be settling when first seen: the name is typed again
+                ' on each tick until the dialog accepts it.
+                If Not vistas.ContainsKey(f) Then vistas(f) = Proxima("")
+                CType(Campo(dono, "fileNameComboBox"), ComboBox).Text = CStr(vistas(f))
+                CType(Campo(dono, "openSaveButton"), Button).PerformClick()
+                Continue For
+            End If
+            If vistas.ContainsKey(f) Then Continue For
+            vistas(f) = Nothing
             If f.GetType().Name = "MessageBoxForm" Then
                 Mensagens.Add(CStr(Campo(f, "msgbox_text")))
                 f.DialogResult = Proxima(DialogResult.OK)
-            ElseIf TypeOf dono Is FileDialog Then
-                CType(Campo(dono, "fileNameComboBox"), ComboBox).Text = Proxima("")
-                CType(Campo(dono, "openSaveButton"), Button).PerformClick()
             ElseIf dono IsNot Nothing Then
                 f.DialogResult = DialogResult.OK
             ElseIf f.Controls.OfType(Of TextBox)().Count = 1 AndAlso f.GetType() Is GetType(Form) Then
