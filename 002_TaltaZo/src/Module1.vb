@@ -1479,7 +1479,7 @@ RetNoZe:
             For iuu = 0 To iCntIA - 1
                 I10 = 0
                 Do While I10 < 6
-                    aV1(I10) = F3ItemAtivos.DGV.Rows(iuu).Cells(I10).Value.ToString
+                    aV1(I10) = tbItemAt.DefaultView(iuu)(I10).ToString
                     I10 = I10 + 1
                 Loop
                 tbAClone.Rows.Add(aV1)

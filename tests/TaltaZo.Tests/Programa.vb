@@ -30,3 +30,19 @@ Public Module Programa
         Return principal
     End Function
 End Module
+
+''' <summary>Types and clicks as a user does, so that focus moves and Leave/LostFocus run.</summary>
+Public Module Usuario
+    Public Sub Digitar(ByVal c As Control, ByVal texto As String)
+        c.Focus()
+        Application.DoEvents()
+        c.Text = texto
+    End Sub
+
+    Public Sub Clicar(ByVal b As Button)
+        b.Focus()
+        Application.DoEvents()
+        b.PerformClick()
+        Application.DoEvents()
+    End Sub
+End Module
