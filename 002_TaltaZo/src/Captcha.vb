@@ -16,32 +16,42 @@ Public Class Captcha
 
     Public ReadOnly Property CaptchaText As String
         Get
+            If sTexto = "" Then NovoTexto()
             Return sTexto
         End Get
     End Property
 
-    Protected Overrides Sub OnCreateControl()
-        MyBase.OnCreateControl()
-        Refresh()
-    End Sub
-
-    Public Overrides Sub Refresh()
+    Private Sub NovoTexto()
         Dim digitos As String = New String(RandomCharacters.Where(Function(c) Char.IsDigit(c)).ToArray())
         sTexto = ""
         For i As Integer = 1 To Math.Min(CaptchaTextLength, 4)
             sTexto = sTexto & digitos(rnd.Next(digitos.Length))
         Next
+    End Sub
+
+    Private Sub Desenhar()
         Dim bmp As New Bitmap(Math.Max(Width, 1), Math.Max(Height, 1))
         Using g As Graphics = Graphics.FromImage(bmp), caneta As New Pen(TextColor), fonte As New Font(FontFamily.GenericSerif, Math.Max(Height \ 3, 8), FontStyle.Bold), pincel As New SolidBrush(TextColor)
             g.Clear(Color.White)
             For i As Integer = 1 To NumberOfLines
                 g.DrawLine(caneta, rnd.Next(bmp.Width), rnd.Next(bmp.Height), rnd.Next(bmp.Width), rnd.Next(bmp.Height))
             Next
-            g.DrawString(sTexto, fonte, pincel, 4, (bmp.Height - fonte.Height) \ 2)
+            g.DrawString(CaptchaText, fonte, pincel, 4, (bmp.Height - fonte.Height) \ 2)
         End Using
         Dim anterior As Image = Image
         Image = bmp
         If anterior IsNot Nothing Then anterior.Dispose()
+    End Sub
+
+    Protected Overrides Sub OnCreateControl()
+        MyBase.OnCreateControl()
+        Desenhar()
+    End Sub
+
+    ''' <summary>Draws a new number.</summary>
+    Public Overrides Sub Refresh()
+        NovoTexto()
+        Desenhar()
         MyBase.Refresh()
     End Sub
 End Class

@@ -637,8 +637,8 @@ Totais:
                 LbQtReal.Text = Format(iCntReal, "###,###,##0") & "  realizações"
                 LbQtReal5.Text = Format(iCntRea2, "###,###,##0") & "  realizações"
             End If
-            DGV4.Rows(0).Selected = False
-            DGV5.Rows(0).Selected = False
+            DGV4.ClearSelection()
+            DGV5.ClearSelection()
         End If
 
     End Sub

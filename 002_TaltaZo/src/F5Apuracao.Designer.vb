@@ -1403,6 +1403,7 @@ Partial Class F5Apuracao
         Me.DGV_PF.Name = "DGV_PF"
         Me.DGV_PF.Size = New System.Drawing.Size(12, 12)
         Me.DGV_PF.TabIndex = 18
+        Me.DGV_PF.Visible = False
         '
         'LbCarVM
         '

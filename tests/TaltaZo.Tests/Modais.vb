@@ -19,7 +19,12 @@ Public Module Modais
     Public Sub Responder(ParamArray r() As Object)
         Mensagens.Clear() : respostas.Clear()
         For Each x In r : respostas.Enqueue(x) : Next
-        If relogio Is Nothing Then relogio = New Timer With {.Interval = 50}
+        If relogio Is Nothing Then
+            relogio = New Timer With {.Interval = 50}
+            ' An exception in an event, which a user would see in Mono's error window, is kept
+            ' among the messages, so that no test passes over it.
+            AddHandler Application.ThreadException, Sub(s, e) Mensagens.Add("Exceção: " & e.Exception.ToString())
+        End If
         relogio.Start()
     End Sub
 

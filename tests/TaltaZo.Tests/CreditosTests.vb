@@ -1,0 +1,95 @@
+Imports TaltaZo.Module1
+
+Public Class CreditosTests
+    ''' <summary>The two BOVESPA notes, the Carteira worked out, and F6SuaConta open from the menu.</summary>
+    Friend Shared Function SuaConta() As TaltaZo.F6SuaConta
+        BovespaTests.DuasNotas()
+        Dim f = TaltaZo.My.MyProject.Forms.F1Principal
+        iSelect = 3
+        TaltaZo.My.MyProject.Forms.F5Apuracao.Show()
+        Clicar(TaltaZo.My.MyProject.Forms.F5Apuracao.btnATUALIZAR_PLANILHAS)
+        TaltaZo.My.MyProject.Forms.F5Apuracao.Close()
+        f.SuaContaToolStripMenuItem.PerformClick()
+        Return TaltaZo.My.MyProject.Forms.F6SuaConta
+    End Function
+
+    ''' <summary>Types the Captcha's number on the form's keypad.</summary>
+    Friend Shared Sub DigitarImagem(ByVal c As TaltaZo.F6SuaConta, ByVal numero As String)
+        Dim teclas = Enumerable.Range(0, 10).Select(Function(i) CType(c.Controls.Find("btn" & i, True)(0), Button)).ToList()
+        For Each digito As Char In numero
+            Clicar(teclas.First(Function(b) b.Text = digito))
+        Next
+    End Sub
+
+    Friend Shared Sub Pedir(ByVal c As TaltaZo.F6SuaConta, ByVal senha As String)
+        Digitar(c.CBUsuario, "fulano")
+        Digitar(c.TBSenha, senha)
+        Clicar(c.btnLimpar)
+        DigitarImagem(c, c.Captcha1.CaptchaText)
+        Clicar(c.btnUsarC)
+    End Sub
+
+    <Fact>
+    Public Sub Imagem_e_tentativas_erradas_seguem_a_regra_de_3()
+        Dim c = SuaConta()
+        Assert.Equal("2", c.LbFaltam.Text)
+        Assert.Matches("^[0-9]{4}$", c.Captcha1.CaptchaText)
+        Digitar(c.CBUsuario, "fulano")
+        Digitar(c.TBSenha, "curta")
+        DigitarImagem(c, c.Captcha1.CaptchaText)
+        Clicar(c.btnUsarC)
+        Assert.Contains("mínimo 8", Modais.Mensagens.Last())
+        Digitar(c.TBSenha, "12345678")
+        For i As Integer = 1 To 3
+            Clicar(c.btnLimpar)
+            DigitarImagem(c, If(c.Captcha1.CaptchaText = "0000", "1111", "0000"))
+            Clicar(c.btnUsarC)
+        Next
+        Assert.Contains("3 tentativas inválidas", Modais.Mensagens.Last())
+        Assert.False(c.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub Usar_creditos_sem_saldo_registra_o_pedido_e_pode_cancelar_ou_refazer()
+        Dim c = SuaConta()
+        Pedir(c, "12345678")
+        Assert.Contains("insuficiente", Modais.Mensagens.Last())
+        Assert.Equal(1, tb1Odide.Rows.Count)
+        Assert.Equal(1, tb2Odide.Rows.Count)
+        Assert.Equal("N", tbCentss.Rows(2).Item(0))
+        Assert.True(TaltaZo.My.MyProject.Forms.F1Principal.lbVermelho.Visible)
+        Assert.True(c.PPedNaoE.Visible)
+
+        Modais.Responder()
+        Digitar(c.TBSenha, "12345678")
+        Clicar(c.btnLimpar)
+        DigitarImagem(c, c.Captcha1.CaptchaText)
+        Clicar(c.btnRefazer)
+        Assert.Contains("insuficiente", Modais.Mensagens.Last())
+
+        Modais.Responder(DialogResult.Yes)
+        Digitar(c.TBSenha, "12345678")
+        Clicar(c.btnLimpar)
+        DigitarImagem(c, c.Captcha1.CaptchaText)
+        Clicar(c.btnCancelar)
+        Assert.False(c.PPedNaoE.Visible)
+        Assert.Equal("S", tbCentss.Rows(2).Item(0))
+    End Sub
+
+    <Fact>
+    Public Sub Com_creditos_pagos_a_convalidacao_assina_as_notas_como_pagas()
+        Dim c = SuaConta()
+        PegaKR.webserv.Pago = True
+        Try
+            Pedir(c, "12345678")
+        Finally
+            PegaKR.webserv.Pago = False
+        End Try
+        Assert.Contains(Modais.Mensagens, Function(m) m.Contains("CONCLUIDA"))
+        Assert.Equal("S", tbCentss.Rows(2).Item(0))
+        For Each operacao As DataRow In tbOper2.Rows
+            Assert.Equal("1010", BCcl.DK2(operacao.Item(12).ToString() & ";" & operacao.Item(0).ToString()))
+        Next
+        Assert.True(TaltaZo.My.MyProject.Forms.F5Apuracao.Visible)
+    End Sub
+End Class
