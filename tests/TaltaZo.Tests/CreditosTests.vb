@@ -9,7 +9,7 @@ Public Class CreditosTests
         TaltaZo.My.MyProject.Forms.F5Apuracao.Show()
         Clicar(TaltaZo.My.MyProject.Forms.F5Apuracao.btnATUALIZAR_PLANILHAS)
         TaltaZo.My.MyProject.Forms.F5Apuracao.Close()
-        f.SuaContaToolStripMenuItem.PerformClick()
+        f.ToolSuaconta.PerformClick()
         Return TaltaZo.My.MyProject.Forms.F6SuaConta
     End Function
 
@@ -34,6 +34,10 @@ Public Class CreditosTests
         Dim c = SuaConta()
         Assert.Equal("2", c.LbFaltam.Text)
         Assert.Matches("^[0-9]{4}$", c.Captcha1.CaptchaText)
+        Dim anterior As String = c.Captcha1.CaptchaText
+        Clicar(c.btnOutro)
+        Assert.Matches("^[0-9]{4}$", c.Captcha1.CaptchaText)
+        Assert.NotEqual(anterior, c.Captcha1.CaptchaText)
         Digitar(c.CBUsuario, "fulano")
         Digitar(c.TBSenha, "curta")
         DigitarImagem(c, c.Captcha1.CaptchaText)
@@ -91,5 +95,80 @@ Public Class CreditosTests
             Assert.Equal("1010", BCcl.DK2(operacao.Item(12).ToString() & ";" & operacao.Item(0).ToString()))
         Next
         Assert.True(TaltaZo.My.MyProject.Forms.F5Apuracao.Visible)
+    End Sub
+End Class
+
+Public Class BonusTests
+    Private Shared Function Bonus() As TaltaZo.F1Bonus
+        Programa.NovaUnidade()
+        Modais.Responder()
+        Programa.Iniciar().RBLiEAceito.Checked = True
+        Programa.Iniciar().BonusToolStripMenuItem.PerformClick()
+        Return TaltaZo.My.MyProject.Forms.F1Bonus
+    End Function
+
+    Private Shared Function Soma(ByVal b As TaltaZo.F1Bonus) As String
+        Dim partes = b.Lb1mais2.Text.Replace("=", "").Split("+"c)
+        Return CStr(CInt(partes(0)) + CInt(partes(1)))
+    End Function
+
+    <Fact>
+    Public Sub Soma_errada_e_login_vazio_sao_recusados()
+        Dim b = Bonus()
+        Digitar(b.CBUsuario, "fulano")
+        Digitar(b.TBSoma, CStr(CInt(Soma(b)) + 1))
+        Clicar(b.btnSolicitar)
+        Assert.Contains("Soma errada", Modais.Mensagens.Last())
+        Digitar(b.CBUsuario, "")
+        Digitar(b.TBSoma, Soma(b))
+        Clicar(b.btnSolicitar)
+        Assert.Contains("LOGIN", Modais.Mensagens.Last())
+    End Sub
+
+    <Fact>
+    Public Sub Soma_certa_pede_o_bonus_ao_servico()
+        Dim b = Bonus()
+        Digitar(b.CBUsuario, "fulano")
+        Digitar(b.TBSoma, Soma(b))
+        Clicar(b.btnSolicitar)
+        Assert.Contains("Usuário não cadastrado", Modais.Mensagens.Last())
+
+        PegaKR.webserv.Pago = True
+        Try
+            Clicar(b.btnSolicitar)
+        Finally
+            PegaKR.webserv.Pago = False
+        End Try
+        Assert.Contains("Você ganhou 10 créditos", Modais.Mensagens.Last())
+    End Sub
+End Class
+
+Public Class ConvalidacaoInterrompidaTests
+    ''' <summary>Marks each credits request of a table as a convalidation that stopped midway.</summary>
+    Private Shared Sub Interromper(ByVal t As DataTable)
+        For Each r As DataRow In t.Rows
+            Dim campos() As String = BCcl.DK(r.Item(1).ToString()).Split(";"c)
+            campos(7) = "sim" : campos(8) = "em processo"
+            r.Item(1) = BCcl.KR1(String.Join(";", campos))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub Pedido_em_processo_avisa_no_inicio_e_Abrir_volta_a_Sua_Conta()
+        Dim c = CreditosTests.SuaConta()
+        CreditosTests.Pedir(c, "12345678")
+        Interromper(tb1Odide)
+        Interromper(tb2Odide)
+        WRITE_XML_NO_ARQUIVO()
+        ds2.WriteXml("C:\TaltaZo\aabcini.xml")
+        Dim arquivo As String = IO.Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", CStr(Today.Year - 1), "Fulano_" & (Today.Year - 1) & ".xml")
+
+        Modais.Responder()
+        Dim f = Programa.Iniciar()
+        Assert.Contains("INTERROMPIDA", Modais.Mensagens.Single())
+
+        Modais.Responder(DialogResult.OK, arquivo)
+        f.Abrir_ToolStripMenutem2.PerformClick()
+        Assert.True(TaltaZo.My.MyProject.Forms.F6SuaConta.Visible)
     End Sub
 End Class
