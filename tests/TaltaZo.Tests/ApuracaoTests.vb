@@ -39,13 +39,8 @@ Public Class ApuracaoTests
 
     <Fact>
     Public Sub Convalidada_mostra_o_lucro_isento_de_marco_e_a_carteira()
-        Dim c = CreditosTests.SuaConta()
-        PegaKR.webserv.Pago = True
-        Try
-            CreditosTests.Pedir(c, "12345678")
-        Finally
-            PegaKR.webserv.Pago = False
-        End Try
+        BovespaTests.DuasNotas()
+        CreditosTests.ConvalidarComCreditosPagos()
         Dim a = TaltaZo.My.MyProject.Forms.F5Apuracao
         Clicar(a.btnATUALIZAR_PLANILHAS)
         Assert.Equal("  Apuração concluida  ", a.LbConclu.Text)
@@ -84,5 +79,37 @@ Public Class ApuracaoTests
         a.TabControl1.SelectedIndex = 6
         Assert.NotNull(a.DGV6.DataSource)
         Assert.DoesNotContain(Modais.Mensagens, Function(m) m.StartsWith("Exceção"))
+    End Sub
+
+    <Fact>
+    Public Sub Day_trade_convalidado_da_resultado_de_day_trade()
+        BovespaTests.NotaDeDayTrade()
+        CreditosTests.ConvalidarComCreditosPagos()
+        Clicar(TaltaZo.My.MyProject.Forms.F5Apuracao.btnATUALIZAR_PLANILHAS)
+        Assert.Equal(100.0, CDbl(tbResulD.Select("Mês = 'Março'").Single()("À Vista Ação")))
+    End Sub
+
+    <Fact>
+    Public Sub Nota_a_adequar_e_nota_invalida_impedem_a_apuracao()
+        BovespaTests.DuasNotas()
+        Dim f = TaltaZo.My.MyProject.Forms.F1Principal
+        tbNoAdeq.Rows.Add("1001", "B")
+        f.ToolCarteira.PerformClick()
+        Clicar(TaltaZo.My.MyProject.Forms.F5Apuracao.btnATUALIZAR_PLANILHAS)
+        Assert.Contains("Adequar Itens/Ativos", Modais.Mensagens.Last())
+        tbNoAdeq.Clear()
+
+
+        ' A note whose signature was altered in the file is invalid once the exercise is opened again.
+        tbOper2.Rows(0)(12) = BCcl.KR1("violada")
+        TaltaZo.My.MyProject.Forms.F5Apuracao.Close()
+        f.Fechar_ToolStripMenuItem.PerformClick()
+        Dim arquivo As String = IO.Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", CStr(Today.Year - 1), "Fulano_" & (Today.Year - 1) & ".xml")
+        Modais.Responder(DialogResult.OK, arquivo)
+        f.Abrir_ToolStripMenutem2.PerformClick()
+        Modais.Responder()
+        f.DeResultadosDeCOMUNSToolStripMenuItem.PerformClick()
+        Assert.Contains("nota inválida", Modais.Mensagens.Last())
+        Assert.True(TaltaZo.My.MyProject.Forms.F1Pendencias.Visible)
     End Sub
 End Class

@@ -135,4 +135,30 @@ Public Class BovespaTests
         Assert.Equal(1, tbNotas2.Rows.Count)
         Assert.Equal("100", Quantidade("PETR4"))
     End Sub
+
+    ''' <summary>A new exercise with note 1003, which buys 100 PETR4 for 2.500,00 and sells them for 2.600,00, both typed as ordinary.</summary>
+    Friend Shared Function NotaDeDayTrade() As TaltaZo.F3NCorretagem
+        ExercicioTests.AbrirNovo().ToolBOVESPA.PerformClick()
+        Dim n = TaltaZo.My.MyProject.Forms.F3NCorretagem
+        Digitar(n.TBoxNN, "1003")
+        Digitar(n.TBDia, DiaDeMarco(0))
+        Digitar(n.TBMes, "03")
+        Operacao(n, "C", "PETR4", "100", "2500")
+        Operacao(n, "V", "PETR4", "100", "2600")
+        Digitar(n.TBoxCBLC, "100")
+        Digitar(n.CBoxDC3, "C")
+        Digitar(n.TBoxVLiqNota, "100")
+        Digitar(n.CBoxDC2, "C")
+        Modais.Responder(DialogResult.Yes, DialogResult.Yes, DialogResult.Yes)
+        Clicar(n.btnSalvarNota)
+        Return n
+    End Function
+
+    <Fact>
+    Public Sub Compra_e_venda_na_mesma_nota_sao_day_trade()
+        NotaDeDayTrade()
+        Assert.Equal(1, tbNotas2.Rows.Count)
+        Assert.All(tbOper2.Rows.Cast(Of DataRow)(), Sub(r) Assert.Equal("D", r("DayTrade")))
+        Assert.Equal("0", Quantidade("PETR4"))
+    End Sub
 End Class

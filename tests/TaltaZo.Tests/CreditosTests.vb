@@ -4,6 +4,10 @@ Public Class CreditosTests
     ''' <summary>The two BOVESPA notes, the Carteira worked out, and F6SuaConta open from the menu.</summary>
     Friend Shared Function SuaConta() As TaltaZo.F6SuaConta
         BovespaTests.DuasNotas()
+        Return AbrirSuaConta()
+    End Function
+
+    Friend Shared Function AbrirSuaConta() As TaltaZo.F6SuaConta
         Dim f = TaltaZo.My.MyProject.Forms.F1Principal
         iSelect = 3
         TaltaZo.My.MyProject.Forms.F5Apuracao.Show()
@@ -19,6 +23,16 @@ Public Class CreditosTests
         For Each digito As Char In numero
             Clicar(teclas.First(Function(b) b.Text = digito))
         Next
+    End Sub
+
+    Friend Shared Sub ConvalidarComCreditosPagos()
+        Dim c = AbrirSuaConta()
+        PegaKR.webserv.Pago = True
+        Try
+            Pedir(c, "12345678")
+        Finally
+            PegaKR.webserv.Pago = False
+        End Try
     End Sub
 
     Friend Shared Sub Pedir(ByVal c As TaltaZo.F6SuaConta, ByVal senha As String)
