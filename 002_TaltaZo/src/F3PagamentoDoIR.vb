@@ -219,7 +219,7 @@ Public Class F3PagamentoDoIR
     ''' </summary>
     Private Sub DGV_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DGV.SelectionChanged
         Dim i As Integer = DGV.CurrentRow.Index
-        DGV.CurrentCell = DGV.Rows(i).Cells(0)
+        If DGV.CurrentCell IsNot DGV.Rows(i).Cells(0) Then DGV.CurrentCell = DGV.Rows(i).Cells(0)
         TBMes.Text = tbIRPago.Rows(i).Item(0).ToString
         TBVrFII.Text = tbIRPago.Rows(i).Item(2).ToString
         TBVrComu.Text = tbIRPago.Rows(i).Item(1).ToString

@@ -9,15 +9,20 @@ Public Class ExercicioTests
         Modais.Responder()
         Programa.Iniciar().RBLiEAceito.Checked = True
         Dim f = Programa.Iniciar()
+        Novo(f, nome, Ano)
+        Return f
+    End Function
+
+    ''' <summary>Exercício, Novo: a Pessoa Física exercise of that investor and year, left open.</summary>
+    Friend Shared Sub Novo(ByVal f As TaltaZo.F1Principal, ByVal nome As String, ByVal ano As String)
         f.NovoExerc_ToolStripMenuItem.PerformClick()
         Dim novo = TaltaZo.My.MyProject.Forms.F2Novo
         novo.CBoxNome.Text = nome
-        novo.CBoxAno.Text = Ano
+        novo.CBoxAno.Text = ano
         novo.RadioButton1.Checked = True
         novo.btnCriarArquivoDeTrabalho.PerformClick()
         novo.Close()
-        Return f
-    End Function
+    End Sub
 
     <Fact>
     Public Sub Novo_Fechar_e_Abrir_o_exercicio()
