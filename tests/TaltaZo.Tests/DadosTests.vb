@@ -109,4 +109,90 @@ Public Class DadosTests
         Clicar(p.btnRegistrar)
         Assert.Equal({"Março", "150,00", "20,00"}, tbIRPago.Rows(2).ItemArray.Select(Function(v) v.ToString()))
     End Sub
+
+    <Fact>
+    Public Sub Custos_e_despesas_fora_das_notas()
+        BovespaTests.DuasNotas()
+        TaltaZo.My.MyProject.Forms.F1Principal.ToolCustos.PerformClick()
+        Dim d = TaltaZo.My.MyProject.Forms.F3Despesas
+        Digitar(d.TBDia, "31")
+        Digitar(d.TBMes, "02")
+        Digitar(d.TBDescricao, "Taxa de custódia")
+        Digitar(d.TBValor, "12,50")
+        Modais.Responder()
+        Clicar(d.btnAdicionar)
+        Assert.Contains("Informe a data", Modais.Mensagens.Single())
+        Assert.Equal(0, tbDGrDes.Rows.Count)
+
+        Digitar(d.TBDia, "15")
+        Digitar(d.TBMes, "03")
+        Clicar(d.btnAdicionar)
+        Digitar(d.TBDia, "20")
+        Digitar(d.TBMes, "03")
+        Digitar(d.TBDescricao, "Assinatura")
+        Digitar(d.TBValor, "7,50")
+        Clicar(d.btnAdicionar)
+        Assert.Equal(2, tbDGrDes.Rows.Count)
+        Assert.Equal(20.0, CDbl(tbDesMes.Rows(2)("SomaDespesas")))
+        Assert.Equal(0.0, CDbl(tbDesMes.Rows(1)("SomaDespesas")))
+
+        Clicar(d.btnVerTx)
+        Assert.Equal(2, d.DGVTaxas.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
+
+        d.DGV1.CurrentCell = d.DGV1.Rows(0).Cells(0)
+        Modais.Responder(DialogResult.Yes)
+        Clicar(d.btnApagarItem)
+        Assert.Equal(1, tbDGrDes.Rows.Count)
+        Assert.Equal(7.5, CDbl(tbDesMes.Rows(2)("SomaDespesas")))
+    End Sub
+
+    <Fact>
+    Public Sub Extrato_filtrado_vai_para_as_tabelas_por_tipo()
+        ExercicioTests.AbrirNovo().DividendosEJurosRecebidos.PerformClick()
+        Dim x = TaltaZo.My.MyProject.Forms.F3Extrato
+        Dim arquivo As String = IO.Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", CStr(Ano), "extrato.txt")
+        IO.File.WriteAllText(arquivo, String.Join(vbCrLf, {"CORRETORA XP - EXTRATO DE CONTA CORRENTE", "SALDO ANTERIOR 1.247,06",
+            "15/03 DIVIDENDOS PETR4 120,00 1.367,06", "16/03 TAXA CUSTODIA 12,50 1.354,56", "20/03 JUROS S/CAPITAL ITUB4 30,00 1.384,56"}), Text.Encoding.UTF8)
+        Modais.Responder(arquivo)
+        Clicar(x.btnProcurarArquivo)
+        Modais.Responder("XP", DialogResult.Yes, DialogResult.Yes, DialogResult.Yes)
+        Clicar(x.btnFiltrarDados)
+        Assert.Contains("Inseriu 3 lançamentos", Modais.Mensagens.Last())
+        Assert.Equal(4, tbExtrat.Rows.Count)
+        Assert.Equal("120,00", tbDividR.Rows.Cast(Of DataRow)().Single()(4))
+        Assert.Equal("30,00", tbJurosR.Rows.Cast(Of DataRow)().Single()(4))
+        Assert.Equal("12,50", tbDGrDes.Rows.Cast(Of DataRow)().Single()(2))
+        x.RDivideR.Checked = True
+        Assert.Equal(1, x.DGV1.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
+
+        x.RPesquisa.Checked = True
+        Digitar(x.TBoxOK, "JUROS")
+        Clicar(x.btnOK)
+        x.DGV1.CurrentCell = x.DGV1.Rows(0).Cells(0)
+        x.R2Divide.Checked = True
+        Modais.Responder(DialogResult.Yes, DialogResult.Yes)
+        Clicar(x.btnLevar)
+        Assert.Equal(2, tbDividR.Rows.Count)
+
+        x.RDivideR.Checked = True
+        x.DGV1.CurrentCell = x.DGV1.Rows(0).Cells(0)
+        Modais.Responder(DialogResult.Yes, DialogResult.Yes)
+        Clicar(x.btnApag2)
+        Assert.Equal(1, tbDividR.Rows.Count)
+
+        x.RExtrato.Checked = True
+        x.DGV1.CurrentCell = x.DGV1.Rows(1).Cells(0)
+        Modais.Responder(DialogResult.Yes, DialogResult.Yes)
+        Clicar(x.btnApagar)
+        Assert.Equal(0, tbExtrat.Rows.Count)
+        Assert.Equal(0, tbDividR.Rows.Count + tbJurosR.Rows.Count + tbDGrDes.Rows.Count)
+
+        IO.File.WriteAllText(arquivo, String.Join(vbCrLf, {"SALDO ANTERIOR 1.000,00", "15/03/2010 DIVIDENDOS PETR4 120,00 1.120,00"}))
+        Modais.Responder(arquivo)
+        Clicar(x.btnProcurarArquivo)
+        Modais.Responder("XP", DialogResult.Yes, DialogResult.Yes, DialogResult.Yes)
+        Clicar(x.btnFiltrarDados)
+        Assert.Equal(0, tbDividR.Rows.Count)
+        Assert.Contains("fora do período", Modais.Mensagens.Last())
+    End Sub
 End Class
