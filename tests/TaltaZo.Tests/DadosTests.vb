@@ -195,4 +195,64 @@ Public Class DadosTests
         Assert.Equal(0, tbDividR.Rows.Count)
         Assert.Contains("fora do período", Modais.Mensagens.Last())
     End Sub
+
+    <Fact>
+    Public Sub Relacao_das_operacoes_lista_e_encontra_um_item()
+        BovespaTests.DuasNotas()
+        TaltaZo.My.MyProject.Forms.F1Principal.ToolRelOper.PerformClick()
+        Dim o = TaltaZo.My.MyProject.Forms.F3Operacoes
+        Assert.Equal(2, o.DGV4.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
+        Digitar(o.TBProcur, "1002")
+        Clicar(o.btnDir)
+        Assert.Equal(1, o.DGV4.CurrentCell.RowIndex)
+    End Sub
+
+    <Fact>
+    Public Sub Adequar_o_nome_de_um_item_troca_em_todas_as_tabelas()
+        BovespaTests.DuasNotas()
+        Dim f = TaltaZo.My.MyProject.Forms.F1Principal
+        f.PosiçãoInicialToolStripMenuItem.PerformClick()
+        LinhaDaPosicao(TaltaZo.My.MyProject.Forms.F3PosicaoInicial, "C", "VISTA", "", "PETR4", "100", "2.000,00")
+        TaltaZo.My.MyProject.Forms.F3PosicaoInicial.Close()
+        f.ToolAdequar.PerformClick()
+        Dim a = TaltaZo.My.MyProject.Forms.F3ItemAtivos
+        a.ListBox1.SelectedItem = "PETR4"
+        Digitar(a.TBoxSubs, "PETR3")
+        Clicar(a.btnSubstituir)
+        Modais.Responder(DialogResult.Yes, DialogResult.Yes, DialogResult.Yes)
+        Clicar(a.btnSim)
+        Assert.All(tbOper2.Rows.Cast(Of DataRow)(), Sub(r) Assert.Equal("PETR3", r("Item.Ativo")))
+        Assert.Equal("PETR3", tbPosIni.Rows(0)("Item-Ati"))
+        Assert.Equal("150", BovespaTests.Quantidade("PETR3"))
+        Assert.Empty(tbItemAt.Select("[Item.Ativo] = 'PETR4'"))
+        Assert.Contains("PETR3", IO.File.ReadAllText(IO.Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", CStr(Ano), "Fulano_" & Ano & ".xml")))
+    End Sub
+
+    <Fact>
+    Public Sub Analisar_um_item_mostra_suas_operacoes_e_posicoes()
+        BovespaTests.DuasNotas()
+        TaltaZo.My.MyProject.Forms.F1Principal.ToolAnalisar.PerformClick()
+        Dim a = TaltaZo.My.MyProject.Forms.F3AnalisarItem
+        a.CBoxItem.SelectedItem = "PETR4"
+        Assert.Equal("PETR4", a.TBoxItem1.Text)
+        Assert.Equal(2, a.DGV4.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
+        Assert.True(a.lbNaoPI.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub Alterar_a_data_de_vencimento_de_opcao()
+        Dim f = ExercicioTests.AbrirNovo()
+        f.ToolAlterarDt.PerformClick()
+        Dim d = TaltaZo.My.MyProject.Forms.F3AlterarData
+        Dim antiga As String = tbDtExer.Rows(3)(0).ToString()
+        d.ListBox1.SelectedIndex = 3
+        Dim nova As String = If(antiga.StartsWith("14"), "15", "14") & antiga.Substring(2)
+        Digitar(d.TBDia, nova.Substring(0, 2))
+        d.btnFechar.Focus()
+        Application.DoEvents()
+        Assert.Equal(nova, tbDtExer.Rows(3)(0))
+        Assert.Equal(nova, sDExe(3))
+        Assert.Contains("A data foi alterada", Modais.Mensagens.Last())
+        Assert.Contains(nova, IO.File.ReadAllText(IO.Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", CStr(Ano), "Fulano_" & Ano & ".xml")))
+    End Sub
 End Class

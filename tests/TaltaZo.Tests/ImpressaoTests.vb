@@ -43,3 +43,48 @@ Public Class ImpressaoTests
         Assert.Contains("Lucro / Prejuízo de Operações COMUNS", UltimoPdf())
     End Sub
 End Class
+
+Public Class ImpressaoDosFormulariosTests
+    <Fact>
+    Public Sub Custos_e_extratos_vao_para_a_impressora_e_operacoes_nao_convalidadas_sao_recusadas()
+        BovespaTests.DuasNotas()
+        Dim f = TaltaZo.My.MyProject.Forms.F1Principal
+        f.ToolCustos.PerformClick()
+        Dim d = TaltaZo.My.MyProject.Forms.F3Despesas
+        Digitar(d.TBDia, "15")
+        Digitar(d.TBMes, "03")
+        Digitar(d.TBDescricao, "Taxa de custodia")
+        Digitar(d.TBValor, "12,50")
+        Clicar(d.btnAdicionar)
+        Dim antes As Integer = ImpressaoTests.Impressos()
+        Clicar(d.btPDF)
+        Clicar(d.btnImprimir)
+        Assert.Equal(antes + 2, ImpressaoTests.Impressos())
+        Assert.Contains("Taxa de custodia", ImpressaoTests.UltimoPdf())
+        d.Close()
+
+        f.DividendosEJurosRecebidos.PerformClick()
+        Dim x = TaltaZo.My.MyProject.Forms.F3Extrato
+        Dim arquivo As String = IO.Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", CStr(Today.Year - 1), "extrato.txt")
+        IO.File.WriteAllText(arquivo, "SALDO ANTERIOR 1.000,00" & vbCrLf & "15/03 DIVIDENDOS PETR4 120,00 1.120,00")
+        Modais.Responder(arquivo)
+        Clicar(x.btnProcurarArquivo)
+        Modais.Responder("XP", DialogResult.Yes, DialogResult.Yes)
+        Clicar(x.btnFiltrarDados)
+        x.RDivideR.Checked = True
+        Clicar(x.btPDF)
+        Assert.Equal(antes + 3, ImpressaoTests.Impressos())
+        Assert.Contains("DIVIDENDOS PETR4", ImpressaoTests.UltimoPdf())
+        x.Close()
+
+        Modais.Responder()
+        f.ToolRelOper.PerformClick()
+        Clicar(TaltaZo.My.MyProject.Forms.F3Operacoes.btPDF)
+        f.ToolAnalisar.PerformClick()
+        TaltaZo.My.MyProject.Forms.F3AnalisarItem.CBoxItem.SelectedItem = "PETR4"
+        Clicar(TaltaZo.My.MyProject.Forms.F3AnalisarItem.btnImprimir)
+        Assert.Equal(2, Modais.Mensagens.Count)
+        Assert.All(Modais.Mensagens, Sub(m) Assert.Contains("relatórios incompletos", m))
+        Assert.Equal(antes + 3, ImpressaoTests.Impressos())
+    End Sub
+End Class
