@@ -36,6 +36,7 @@ Partial Public Class F3NCorretagem_2
             For I = 0 To iCntDGFu - 1
 
                 sN_D_A_L = "sim"
+                FATOR = DGVFut.Rows(I).Cells(1).Value
                 'MODIFICACAO incluido negociacao PAPEL
                 Dim sNDAL As String
                 sNDAL = DGVFut.Rows(I).Cells(5).Value.ToString
@@ -52,8 +53,6 @@ Partial Public Class F3NCorretagem_2
                 ' A bad row abandons the whole note through Exit Sub before any text box or total
                 ' is written, so every field keeps its previous value.
                 If sN_D_A_L = "nao" Then
-
-                    FATOR = DGVFut.Rows(I).Cells(1).Value
 
                     Dim sNLinha As String = ""
 
