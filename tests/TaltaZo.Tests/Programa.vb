@@ -36,6 +36,9 @@ Public Module Usuario
     Public Sub Digitar(ByVal c As Control, ByVal texto As String)
         c.Focus()
         Application.DoEvents()
+        ' Typing into a combo goes into its text box, as the keyboard does.
+        Dim caixa = GetType(ComboBox).GetField("textbox_ctrl", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If TypeOf c Is ComboBox AndAlso caixa.GetValue(c) IsNot Nothing Then c = CType(caixa.GetValue(c), Control)
         c.Text = texto
     End Sub
 

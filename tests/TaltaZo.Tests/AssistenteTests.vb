@@ -1,0 +1,86 @@
+Imports TaltaZo.Module1
+
+Public Class AssistenteTests
+    ''' <summary>Note 1004 buys 100 calls PETRD30, expiring on the exercise date of April, for 50,00.</summary>
+    Friend Shared Function NotaDeOpcao() As TaltaZo.F3NCorretagem
+        ExercicioTests.AbrirNovo().ToolBOVESPA.PerformClick()
+        Dim n = TaltaZo.My.MyProject.Forms.F3NCorretagem
+        Digitar(n.TBoxNN, "1004")
+        Digitar(n.TBDia, BovespaTests.DiaDeMarco(0))
+        Digitar(n.TBMes, "03")
+        Digitar(n.CBox_CV, "C")
+        Digitar(n.CB_TipoM, "OPCAO DE COMPRA")
+        Digitar(n.CB_Prazo, sDExe(3))
+        Digitar(n.CB_ItemAt, "PETRD30")
+        Digitar(n.CB_Day, "C")
+        Digitar(n.TB_Quant, "100")
+        Digitar(n.TB_OpAju, "50")
+        Clicar(n.btnAdicionar)
+        Fechar(n, "50", "D")
+        Return n
+    End Function
+
+    Private Shared Sub Fechar(ByVal n As TaltaZo.F3NCorretagem, ByVal valor As String, ByVal dc As String)
+        Digitar(n.TBoxBOVE, "0,00")
+        Digitar(n.TBoxCorr, "0,00")
+        ' Under Mono a combo cleared by the form and given back the item it had selected raises no
+        ' TextChanged, so the D/C goes in before the amount whose change works the totals out.
+        Digitar(n.CBoxDC3, dc)
+        Digitar(n.TBoxCBLC, valor)
+        Digitar(n.TBoxVLiqNota, valor)
+        Digitar(n.CBoxDC2, dc)
+        Modais.Responder(DialogResult.Yes, DialogResult.Yes, DialogResult.Yes)
+        Clicar(n.btnSalvarNota)
+    End Sub
+
+    ''' <summary>Opens the form's Assistente on one of its markets and selects the first line.</summary>
+    Private Shared Sub Assistente(ByVal n As TaltaZo.F3NCorretagem, ByVal mercado As Button)
+        If Not n.PanelOpen.Visible Then Clicar(n.btnAssistente)
+        Clicar(mercado)
+        n.DGVOpen.CurrentCell = n.DGVOpen.Rows(0).Cells(0)
+    End Sub
+
+    <Fact>
+    Public Sub Comprou_preenche_uma_operacao_a_vista()
+        BovespaTests.DuasNotas()
+        TaltaZo.My.MyProject.Forms.F1Principal.AssistenteDeAVistaToolStripMenuItem.PerformClick()
+        Dim n = TaltaZo.My.MyProject.Forms.F3NCorretagem
+        Digitar(n.TBoxNN, "1006")
+        Digitar(n.TBDia, BovespaTests.DiaDeMarco(4))
+        Digitar(n.TBMes, "03")
+        Assistente(n, n.btnAcoes)
+        Assert.Equal("NEGOCIADAS A VISTA", n.Lb1.Text)
+        Clicar(n.btn1)
+        Assert.Equal({"C", "VISTA", "PETR4", "C"}, {n.CBox_CV.Text, n.CB_TipoM.Text, n.CB_ItemAt.Text, n.CB_Day.Text})
+    End Sub
+
+    <Fact>
+    Public Sub A_opcao_micou_encerra_a_opcao_numa_nota_FEO()
+        Dim n = NotaDeOpcao()
+        Assistente(n, n.btnOpcoes)
+        Assert.Equal("OPÇÕES NEGOCIADAS", n.Lb1.Text)
+        Clicar(n.btn1)
+        Dim feo As String = "FEO" & sDExe(3).Substring(0, 2) & sDExe(3).Substring(3, 2)
+        Assert.Equal(feo, n.TBoxNN.Text)
+        Modais.Responder(DialogResult.Yes, DialogResult.Yes)
+        Clicar(n.btnSalvarNota)
+        Assert.Equal("-100", tbOper2.Select("Nota = '" & feo & "'").Single()("Quantidade"))
+        Assert.Equal("0", BovespaTests.Quantidade("PETRD30"))
+    End Sub
+
+    <Fact>
+    Public Sub Opcao_exercida_entrega_a_acao()
+        Dim n = NotaDeOpcao()
+        Digitar(n.TBoxNN, "1005")
+        Digitar(n.TBDia, sDExe(3).Substring(0, 2))
+        Digitar(n.TBMes, sDExe(3).Substring(3, 2))
+        Assistente(n, n.btnOpcoes)
+        Modais.Responder("100", "3000")
+        Clicar(n.btn2)
+        Assert.Equal(2, n.DataGridView2.Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
+        Fechar(n, "3000", "D")
+        Assert.Equal("0", BovespaTests.Quantidade("PETRD30"))
+        Assert.Equal("100", BovespaTests.Quantidade("PETROBRAS"))
+        Assert.StartsWith("EXERC OPC COMPRA", tbOper2.Select("Nota = '1005' AND CV = 'C'").Single()("Mercado").ToString())
+    End Sub
+End Class
