@@ -83,4 +83,57 @@ Public Class AssistenteTests
         Assert.Equal("100", BovespaTests.Quantidade("PETROBRAS"))
         Assert.StartsWith("EXERC OPC COMPRA", tbOper2.Select("Nota = '1005' AND CV = 'C'").Single()("Mercado").ToString())
     End Sub
+
+    ''' <summary>Note 1007 buys 100 VALE3 on a 30-day term for 6.000,00; note 1008, on the day the term ends, is open.</summary>
+    Private Shared Function NotaDeTermo() As TaltaZo.F3NCorretagem
+        ExercicioTests.AbrirNovo().ToolBOVESPA.PerformClick()
+        Dim n = TaltaZo.My.MyProject.Forms.F3NCorretagem
+        Digitar(n.TBoxNN, "1007")
+        Digitar(n.TBDia, BovespaTests.DiaDeMarco(0))
+        Digitar(n.TBMes, "03")
+        Digitar(n.CBox_CV, "C")
+        Digitar(n.CB_TipoM, "TERMO")
+        Digitar(n.CB_Prazo, "30")
+        Digitar(n.CB_ItemAt, "VALE3")
+        Digitar(n.CB_Day, "C")
+        Digitar(n.TB_Quant, "100")
+        Digitar(n.TB_OpAju, "6000")
+        Clicar(n.btnAdicionar)
+        Fechar(n, "6000", "D")
+        Assert.Equal("aberto", tbItemAt.Select("[Item.Ativo] = 'VALE3'").Single()("Posição"))
+        Digitar(n.TBoxNN, "1008")
+        Digitar(n.TBDia, BovespaTests.DiaDeMarco(21))
+        Digitar(n.TBMes, "03")
+        Assistente(n, n.btnTermos)
+        Assert.Equal("TERMOS NEGOCIADOS", n.Lb1.Text)
+        Return n
+    End Function
+
+    <Fact>
+    Public Sub Termo_liquidado()
+        Dim n = NotaDeTermo()
+        Modais.Responder("100", "6100")
+        Clicar(n.btn3)
+        Fechar(n, "6100", "C")
+        Dim venda = tbOper2.Select("Nota = '1008'").Single()
+        Assert.Equal("TERMO Liquidou", venda("Mercado"))
+        Assert.Equal("-100", venda("Quantidade"))
+        Assert.Equal("0", BovespaTests.Quantidade("VALE3"))
+    End Sub
+
+    <Fact>
+    Public Sub Termo_que_ficou_com_a_acao()
+        Dim n = NotaDeTermo()
+        Clicar(n.btnLimpar)
+        Digitar(n.TBDia, BovespaTests.DiaDeMarco(14))
+        Digitar(n.TBMes, "03")
+        Assistente(n, n.btnTermos)
+        Modais.Responder("100", "6000", DialogResult.Yes, DialogResult.Yes)
+        Clicar(n.btn2)
+        Assert.StartsWith("FET", n.TBoxNN.Text)
+        Dim fet As String = n.TBoxNN.Text
+        Fechar(n, "0", "C")
+        Assert.Equal(2, tbOper2.Select("Nota = '" & fet & "'").Length)
+        Assert.Equal("100", tbItemAt.Select("[Item.Ativo] = 'VALE3' AND Mercado = 'VISTA'").Single()("Quant"))
+    End Sub
 End Class
