@@ -192,7 +192,7 @@ Partial Public Class F3NCorretagem
             Dim iC1 As Integer
             Dim iaValor() As Object
 
-            tbCloneQ.Clear() : tbCloneQ.Columns.Clear()
+            dgvC.DataSource = Nothing : tbCloneQ.Clear() : tbCloneQ.Columns.Clear()
             ' The first two tokens are skipped, so "Campo 1" holds token index 2.
             For i1 = 2 To iDiv1 - 1
                 tbCloneQ.Columns.Add("Campo " & i1 - 1, GetType(String))

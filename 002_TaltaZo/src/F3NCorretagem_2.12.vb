@@ -119,7 +119,7 @@ Partial Public Class F3NCorretagem_2
         Dim iqpalavras As Integer = arrayDelims.Count
 
         If iqpalavras > 0 Then
-            tbCloneQ.Clear() : tbCloneQ.Columns.Clear()
+            dgvC.DataSource = Nothing : tbCloneQ.Clear() : tbCloneQ.Columns.Clear()
             For i = 2 To iqpalavras - 1
                 tbCloneQ.Columns.Add("Campo " & i - 1, GetType(String))
             Next

@@ -1,0 +1,106 @@
+Imports TaltaZo.Module1
+
+Public Class ImportacaoTests
+    Private Shared ReadOnly Ano As String = CStr(Today.Year - 1)
+
+    Friend Shared Function ArquivoDeNotas() As String
+        Dim dia As String = BovespaTests.DiaDeMarco(0) & "/03/" & Ano
+        Dim arquivo As String = IO.Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", Ano, "notas.txt")
+        IO.File.WriteAllText(arquivo, String.Join(vbCrLf, {
+            "NOTA DE CORRETAGEM",
+            "NR. NOTA FOLHA DATA PREGAO",
+            "1001 1 " & dia,
+            "XP INVESTIMENTOS CCTVM S/A",
+            "NEGOCIOS REALIZADOS",
+            "Q NEGOCIACAO C/V TIPO MERCADO PRAZO ESPECIFICACAO DO TITULO OBS QUANTIDADE PRECO/AJUSTE VALOR OPERACAO/AJUSTE D/C",
+            "1-BOVESPA C VISTA PETROBRAS PN 100 25,00 2.500,00 D",
+            "RESUMO DOS NEGOCIOS",
+            "VALOR DAS OPERACOES 2.500,00",
+            "RESUMO FINANCEIRO",
+            "VALOR LIQUIDO DAS OPERACOES 2.500,00 D",
+            "TAXA DE LIQUIDACAO 0,00 D",
+            "TAXA DE REGISTRO 0,00 D",
+            "TOTAL CBLC 2.500,00 D",
+            "EMOLUMENTOS 0,00 D",
+            "TOTAL BOVESPA / SOMA 0,00 D",
+            "CORRETAGEM 0,00 D",
+            "ISS 0,00 D",
+            "OUTRAS 0,00 C",
+            "LIQUIDO PARA " & dia & " 2.500,00 D"}))
+        Return arquivo
+    End Function
+
+    <Fact>
+    Public Sub Notas_de_um_arquivo_de_texto_com_o_esquema_criado_pelo_usuario()
+        ExercicioTests.AbrirNovo().ToolBOVESPA.PerformClick()
+        Dim n = TaltaZo.My.MyProject.Forms.F3NCorretagem
+        Modais.Responder(ArquivoDeNotas())
+        Clicar(n.btnProcurarArquivo)
+        Modais.Responder(DialogResult.Yes)
+        Clicar(n.btnFiltrarDados)
+        Assert.Contains("FALTA UM ESQUEMA", Modais.Mensagens.Last())
+        Assert.Equal("NUMERO DA NOTA", n.LbProcur.Text)
+        Marcar(n, 2, 0)
+        Marcar(n, 2, 2)
+        Clicar(n.btnSave)
+        Modais.Responder(DialogResult.Yes)
+        Clicar(n.btnFiltrarDados)
+        Assert.Contains("FALTAM OS DADOS DE FECHAMENTO", Modais.Mensagens.Last())
+        ' Each closing value the form asks for is on the line it proposes, in its field that holds money.
+        Do While n.btnGrava.Enabled AndAlso n.PaLinhas.Visible
+            Dim linha As Integer = n.LBLinha.SelectedIndex
+            n.LBLinha.SelectedIndex = linha
+            Marcar(n, linha, n.dgvC.Rows(0).Cells.Cast(Of DataGridViewCell)().ToList().FindIndex(Function(c) c.Value.ToString() Like "*,##"))
+        Loop
+        Clicar(n.btnSave)
+        Modais.Responder(DialogResult.Yes)
+        Clicar(n.btnFiltrarDados)
+        Assert.Contains("C O N C L U I D A", Modais.Mensagens.Last())
+        Assert.Equal("1001", tbNotas2.Rows.Cast(Of DataRow)().Single()(0))
+        Dim op = tbOper2.Rows.Cast(Of DataRow)().Single()
+        Assert.Equal({"C", "VISTA", "PETROBRAS PN", "100", "-2.500,00"}, {op("CV"), op("Mercado"), op("Item.Ativo"), op("Quantidade"), op("Vr.Operação")})
+        Assert.Equal("0100", BCcl.DK2(op(12).ToString() & ";1001"))
+        Assert.Equal("100", BovespaTests.Quantidade("PETROBRAS PN"))
+    End Sub
+
+    <Fact>
+    Public Sub Planilha_InfoCEI_vira_nota_provisoria_que_impede_a_apuracao()
+        Dim f = ExercicioTests.AbrirNovo()
+        f.ToolBOVESPA.PerformClick()
+        Dim n = TaltaZo.My.MyProject.Forms.F3NCorretagem
+        Dim arquivo As String = IO.Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", Ano, "infocei.txt")
+        IO.File.WriteAllText(arquivo, String.Join(vbCrLf, {"Data Negócio C/V Mercado Prazo Código Especificação do Ativo Quantidade Preço Valor Total",
+            BovespaTests.DiaDeMarco(0) & "/03/" & Ano & " C Mercado a Vista PETR4 PETROBRAS PN 100 25,00 2.500,00", "Total 2.500,00"}))
+        Modais.Responder(arquivo)
+        Clicar(n.btnProcurarArquivo)
+        Clicar(n.btnFiltrarDados)
+        Assert.Contains("C O N C L U I D A", Modais.Mensagens.Last())
+        Assert.Equal("P001", tbNotas2.Rows.Cast(Of DataRow)().Single()(0))
+        Assert.Equal("PETR4", tbOper2.Rows.Cast(Of DataRow)().Single()("Item.Ativo"))
+        n.Close()
+
+        f.ToolCarteira.PerformClick()
+        Modais.Responder()
+        Clicar(TaltaZo.My.MyProject.Forms.F5Apuracao.btnATUALIZAR_PLANILHAS)
+        Assert.Contains(Modais.Mensagens, Function(m) m.Contains("NOTA PROVISÓRIA"))
+    End Sub
+
+    <Fact>
+    Public Sub Planilha_xls_e_recusada()
+        ExercicioTests.AbrirNovo().ToolBOVESPA.PerformClick()
+        Dim n = TaltaZo.My.MyProject.Forms.F3NCorretagem
+        n.TBoxArquivo.Text = IO.Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", Ano, "notas.xls")
+        Clicar(n.btnFiltrarDados)
+        Assert.Contains("arquivos de TEXTO", Modais.Mensagens.Single())
+        Assert.Equal(0, tbNotas2.Rows.Count)
+    End Sub
+
+    ''' <summary>Marks, in the esquema panel, the field of a line of the text as the data the form asks for.</summary>
+    Private Shared Sub Marcar(ByVal n As TaltaZo.F3NCorretagem, ByVal linha As Integer, ByVal campo As Integer)
+        n.LBLinha.SelectedIndex = linha
+        n.dgvC.CurrentCell = n.dgvC.Rows(0).Cells(campo)
+        n.dgvC.Rows(0).Cells(campo).Selected = True
+        Modais.Responder(DialogResult.Yes, DialogResult.Yes)
+        Clicar(n.btnGrava)
+    End Sub
+End Class
