@@ -103,4 +103,77 @@ Public Class ImportacaoTests
         Modais.Responder(DialogResult.Yes, DialogResult.Yes)
         Clicar(n.btnGrava)
     End Sub
+
+    ''' <summary>
+    ''' Marks, in the BM&amp;F form's esquema panel, each datum the form asks for: the note's number
+    ''' and date, each field of the operation line, then each closing value, on the line the form
+    ''' proposes, in the money field after its search word.
+    ''' </summary>
+    Private Shared Sub MarcarEsquemaBMF(ByVal n As TaltaZo.F3NCorretagem_2)
+        Dim operacao = {"""C"" ou ""V""", "o Nome do Ativo", "a Data de Vencimento", "a Quantidade", "o Preço", "Tipo", "o Valor da Operação", """D"" ou ""C""", "a Taxa"}
+        Do While n.btnGrava.Enabled AndAlso n.PaLinhas.Visible
+            Dim pedido As String = n.LbProcur.Text
+            Dim linha As Integer = Math.Max(n.LBLinha.SelectedIndex, 0)
+            Dim campo As Integer = Array.FindIndex(operacao, Function(k) pedido.StartsWith(k))
+            If pedido = "NUMERO DA NOTA" OrElse pedido = "DATA DO PREGAO" Then
+                linha = 2 : campo = If(pedido = "NUMERO DA NOTA", 0, 2)
+            ElseIf campo >= 0 Then
+                linha = 5
+            Else
+                n.LBLinha.SelectedIndex = linha
+                Dim campos = n.dgvC.Rows(0).Cells.Cast(Of DataGridViewCell)().Select(Function(c) c.Value.ToString()).ToList()
+                Dim inicio As Integer = If(pedido.StartsWith("Outros"), 0, Math.Max(0, campos.FindIndex(Function(c) n.TBPalavra.Text.StartsWith(c))))
+                campo = campos.FindIndex(inicio, Function(c) c Like "*,##")
+            End If
+            n.LBLinha.SelectedIndex = linha
+            n.dgvC.CurrentCell = n.dgvC.Rows(0).Cells(campo)
+            n.dgvC.Rows(0).Cells(campo).Selected = True
+            Modais.Responder(DialogResult.Yes, DialogResult.Yes)
+            Clicar(n.btnGrava)
+            If n.LbProcur.Text = pedido AndAlso n.btnGrava.Enabled Then Throw New InvalidOperationException("O esquema recusou " & pedido & ": " & String.Join("|", Modais.Mensagens))
+        Loop
+        Clicar(n.btnSave)
+        Modais.Responder(DialogResult.Yes)
+        Clicar(n.btnFiltrarDados)
+    End Sub
+
+    <Fact>
+    Public Sub Notas_BMF_de_um_arquivo_de_texto_e_recusa_de_notas_BOVESPA()
+        Dim n = FuturoTests.FormularioComCorretora()
+        Dim dia As String = BovespaTests.DiaDeMarco(0) & "/03/" & Ano
+        Modais.Responder(ArquivoDeNotas())
+        Clicar(n.btnProcurarArquivo)
+        Modais.Responder(DialogResult.Yes)
+        Clicar(n.btnFiltrarDados)
+        Assert.Contains(Modais.Mensagens, Function(m) m.Contains("BOVESPA"))
+        Assert.Equal(0, tbNotaFu.Rows.Count)
+
+        Dim arquivo As String = IO.Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", Ano, "bmf.txt")
+        IO.File.WriteAllText(arquivo, String.Join(vbCrLf, {
+            "NOTA DE CORRETAGEM",
+            "NR. NOTA FOLHA DATA PREGAO",
+            "2001 1 " & dia,
+            "XP INVESTIMENTOS CCTVM S/A",
+            "C/V MERCADORIA VENCIMENTO QUANTIDADE PRECO/AJUSTE TIPO NEGOCIO VALOR OPERACAO/AJUSTE D/C TAXA OPERACIONAL",
+            "C WINJ20 15/04/" & Ano & " 1 100.000,0000 NORMAL 20,00 C 1,00",
+            "VALOR DOS NEGOCIOS 20,00 C",
+            "TAXA REGISTRO BM&F 0,00 D",
+            "TAXAS BM&F EMOL+F.GAR 0,00 D",
+            "IRRF 0,00",
+            "IRRF DAYTRADE 0,00",
+            "+OUTROS CUSTOS 0,00 I.S.S 0,00",
+            "OUTROS 0,00 TOTAL LIQUIDO DA NOTA 19,00 C"}))
+        Modais.Responder(arquivo)
+        Clicar(n.btnProcurarArquivo)
+        Modais.Responder(DialogResult.Yes)
+        Clicar(n.btnFiltrarDados)
+        Assert.Contains("FALTA UM ESQUEMA", Modais.Mensagens.Last())
+        For rodada As Integer = 1 To 3
+            If tbNotaFu.Rows.Count > 0 OrElse Not n.PaLinhas.Visible Then Exit For
+            MarcarEsquemaBMF(n)
+        Next
+        Assert.Equal("2001", tbNotaFu.Rows.Cast(Of DataRow)().Single()(0))
+        Dim op = tbOper2.Rows.Cast(Of DataRow)().Single()
+        Assert.Equal({"FUTURO", "WINJ20C1", "1", "20,00", "C"}, {op("Mercado"), op("Item.Ativo"), op("Quantidade"), op("Vr.Operação"), op("DC")})
+    End Sub
 End Class
