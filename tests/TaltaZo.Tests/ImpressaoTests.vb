@@ -88,3 +88,39 @@ Public Class ImpressaoDosFormulariosTests
         Assert.Equal(antes + 3, ImpressaoTests.Impressos())
     End Sub
 End Class
+
+Public Class ImpressaoDaApuracaoTests
+    <Fact>
+    Public Sub Convalidado_imprime_e_salva_os_relatorios_da_apuracao()
+        BovespaTests.DuasNotas()
+        CreditosTests.ConvalidarComCreditosPagos()
+        Dim a = TaltaZo.My.MyProject.Forms.F5Apuracao
+        Clicar(a.btnATUALIZAR_PLANILHAS)
+        Dim antes As Integer = ImpressaoTests.Impressos()
+        Modais.Responder()
+
+        Dim f = TaltaZo.My.MyProject.Forms.F1Principal
+        f.SalvarRelatóriosEmArquivoPDFToolStripMenuItem.PerformClick()
+        f.RadioButton2.Checked = True
+        Clicar(f.btnSaPDF)
+        Assert.Contains("PETR4", ImpressaoTests.UltimoPdf())
+        f.SalvarRelatóriosEmArquivoPDFToolStripMenuItem.PerformClick()
+        f.RadioButton3.Checked = True
+        Clicar(f.btnSaPDF)
+        Assert.Contains("FII", ImpressaoTests.UltimoPdf())
+
+        a.TabControl1.SelectedIndex = 4
+        Clicar(a.btnImprimir)
+        Clicar(a.btPDFRea)
+        f.DesempenhoDosNegociosToolStripMenuItem.PerformClick()
+        Clicar(TaltaZo.My.MyProject.Forms.F5Desempenho.btnImprimir)
+        Clicar(TaltaZo.My.MyProject.Forms.F5Desempenho.btPDF)
+        a.TabControl1.SelectedIndex = 2
+        Clicar(a.btnSimular)
+        Clicar(TaltaZo.My.MyProject.Forms.F5Simular.btnImprimir)
+        Clicar(TaltaZo.My.MyProject.Forms.F5Simular.btnPDF)
+        Assert.DoesNotContain(Modais.Mensagens, Function(m) m.Contains("relatórios incompletos") OrElse m.StartsWith("Exceção"))
+        Assert.Equal(antes + 8, ImpressaoTests.Impressos())
+        Assert.Contains("RENDA VARIÁVEL", ImpressaoTests.UltimoPdf().ToUpper())
+    End Sub
+End Class
