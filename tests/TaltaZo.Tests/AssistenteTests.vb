@@ -5,17 +5,8 @@ Public Class AssistenteTests
     Friend Shared Function NotaDeOpcao() As TaltaZo.F3NCorretagem
         ExercicioTests.AbrirNovo().ToolBOVESPA.PerformClick()
         Dim n = TaltaZo.My.MyProject.Forms.F3NCorretagem
-        Digitar(n.TBoxNN, "1004")
-        Digitar(n.TBDia, BovespaTests.DiaDeMarco(0))
-        Digitar(n.TBMes, "03")
-        Digitar(n.CBox_CV, "C")
-        Digitar(n.CB_TipoM, "OPCAO DE COMPRA")
-        Digitar(n.CB_Prazo, sDExe(3))
-        Digitar(n.CB_ItemAt, "PETRD30")
-        Digitar(n.CB_Day, "C")
-        Digitar(n.TB_Quant, "100")
-        Digitar(n.TB_OpAju, "50")
-        Clicar(n.btnAdicionar)
+        BovespaTests.Cabecalho(n, "1004", BovespaTests.DiaDeMarco(0))
+        BovespaTests.Operacao(n, "C", "PETRD30", "100", "50", "OPCAO DE COMPRA", sDExe(3))
         Fechar(n, "50", "D")
         Return n
     End Function
@@ -45,9 +36,7 @@ Public Class AssistenteTests
         BovespaTests.DuasNotas()
         TaltaZo.My.MyProject.Forms.F1Principal.AssistenteDeAVistaToolStripMenuItem.PerformClick()
         Dim n = TaltaZo.My.MyProject.Forms.F3NCorretagem
-        Digitar(n.TBoxNN, "1006")
-        Digitar(n.TBDia, BovespaTests.DiaDeMarco(4))
-        Digitar(n.TBMes, "03")
+        BovespaTests.Cabecalho(n, "1006", BovespaTests.DiaDeMarco(4))
         Assistente(n, n.btnAcoes)
         Assert.Equal("NEGOCIADAS A VISTA", n.Lb1.Text)
         Clicar(n.btn1)
@@ -88,22 +77,11 @@ Public Class AssistenteTests
     Private Shared Function NotaDeTermo() As TaltaZo.F3NCorretagem
         ExercicioTests.AbrirNovo().ToolBOVESPA.PerformClick()
         Dim n = TaltaZo.My.MyProject.Forms.F3NCorretagem
-        Digitar(n.TBoxNN, "1007")
-        Digitar(n.TBDia, BovespaTests.DiaDeMarco(0))
-        Digitar(n.TBMes, "03")
-        Digitar(n.CBox_CV, "C")
-        Digitar(n.CB_TipoM, "TERMO")
-        Digitar(n.CB_Prazo, "30")
-        Digitar(n.CB_ItemAt, "VALE3")
-        Digitar(n.CB_Day, "C")
-        Digitar(n.TB_Quant, "100")
-        Digitar(n.TB_OpAju, "6000")
-        Clicar(n.btnAdicionar)
+        BovespaTests.Cabecalho(n, "1007", BovespaTests.DiaDeMarco(0))
+        BovespaTests.Operacao(n, "C", "VALE3", "100", "6000", "TERMO", "30")
         Fechar(n, "6000", "D")
         Assert.Equal("aberto", tbItemAt.Select("[Item.Ativo] = 'VALE3'").Single()("Posição"))
-        Digitar(n.TBoxNN, "1008")
-        Digitar(n.TBDia, BovespaTests.DiaDeMarco(21))
-        Digitar(n.TBMes, "03")
+        BovespaTests.Cabecalho(n, "1008", BovespaTests.DiaDeMarco(21))
         Assistente(n, n.btnTermos)
         Assert.Equal("TERMOS NEGOCIADOS", n.Lb1.Text)
         Return n

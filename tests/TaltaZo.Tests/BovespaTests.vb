@@ -10,10 +10,18 @@ Public Class BovespaTests
         Return d.AddDays(dias).Day.ToString("00")
     End Function
 
-    ''' <summary>Types one spot operation into the open BOVESPA form and adds it.</summary>
-    Friend Shared Sub Operacao(ByVal n As TaltaZo.F3NCorretagem, ByVal cv As String, ByVal item As String, ByVal qtd As String, ByVal valor As String)
+    ''' <summary>Types the note's number and its trading day in March.</summary>
+    Friend Shared Sub Cabecalho(ByVal n As TaltaZo.F3NCorretagem, ByVal numero As String, ByVal dia As String)
+        Digitar(n.TBoxNN, numero)
+        Digitar(n.TBDia, dia)
+        Digitar(n.TBMes, "03")
+    End Sub
+
+    ''' <summary>Types one ordinary operation (spot unless told) into the open BOVESPA form and adds it.</summary>
+    Friend Shared Sub Operacao(ByVal n As TaltaZo.F3NCorretagem, ByVal cv As String, ByVal item As String, ByVal qtd As String, ByVal valor As String, Optional ByVal mercado As String = "VISTA", Optional ByVal prazo As String = "")
         Digitar(n.CBox_CV, cv)
-        Digitar(n.CB_TipoM, "VISTA")
+        Digitar(n.CB_TipoM, mercado)
+        If prazo <> "" Then Digitar(n.CB_Prazo, prazo)
         Digitar(n.CB_ItemAt, item)
         Digitar(n.CB_Day, "C")
         Digitar(n.TB_Quant, qtd)
@@ -24,9 +32,7 @@ Public Class BovespaTests
     ''' <summary>Types and saves a one-operation note in the BOVESPA form, as a user does.</summary>
     Friend Shared Function Nota(ByVal numero As String, ByVal dia As String, ByVal cv As String, ByVal qtd As String, ByVal valor As String) As TaltaZo.F3NCorretagem
         Dim n = TaltaZo.My.MyProject.Forms.F3NCorretagem
-        Digitar(n.TBoxNN, numero)
-        Digitar(n.TBDia, dia)
-        Digitar(n.TBMes, "03")
+        Cabecalho(n, numero, dia)
         Digitar(n.TBAno, Ano)
         Operacao(n, cv, "PETR4", qtd, valor)
         Digitar(n.TBoxCBLC, valor)
@@ -69,9 +75,7 @@ Public Class BovespaTests
         Dim f = ExercicioTests.AbrirNovo()
         f.NotaBovespaToolStripMenuItem.PerformClick()
         Dim n = TaltaZo.My.MyProject.Forms.F3NCorretagem
-        Digitar(n.TBoxNN, "1001")
-        Digitar(n.TBDia, DiaDeMarco(0))
-        Digitar(n.TBMes, "03")
+        Cabecalho(n, "1001", DiaDeMarco(0))
         Operacao(n, "C", "PETR4", "100", "2500")
         Clicar(n.btnSalvarNota)
         Assert.Contains("CBLC", Modais.Mensagens.Single())
@@ -140,9 +144,7 @@ Public Class BovespaTests
     Friend Shared Function NotaDeDayTrade() As TaltaZo.F3NCorretagem
         ExercicioTests.AbrirNovo().ToolBOVESPA.PerformClick()
         Dim n = TaltaZo.My.MyProject.Forms.F3NCorretagem
-        Digitar(n.TBoxNN, "1003")
-        Digitar(n.TBDia, DiaDeMarco(0))
-        Digitar(n.TBMes, "03")
+        Cabecalho(n, "1003", DiaDeMarco(0))
         Operacao(n, "C", "PETR4", "100", "2500")
         Operacao(n, "V", "PETR4", "100", "2600")
         Digitar(n.TBoxCBLC, "100")

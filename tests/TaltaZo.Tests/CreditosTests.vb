@@ -35,11 +35,16 @@ Public Class CreditosTests
         End Try
     End Sub
 
-    Friend Shared Sub Pedir(ByVal c As TaltaZo.F6SuaConta, ByVal senha As String)
+    ''' <summary>Fills in the user, the password and the Captcha's number, as each request needs.</summary>
+    Friend Shared Sub Identificar(ByVal c As TaltaZo.F6SuaConta, ByVal senha As String)
         Digitar(c.CBUsuario, "fulano")
         Digitar(c.TBSenha, senha)
         Clicar(c.btnLimpar)
         DigitarImagem(c, c.Captcha1.CaptchaText)
+    End Sub
+
+    Friend Shared Sub Pedir(ByVal c As TaltaZo.F6SuaConta, ByVal senha As String)
+        Identificar(c, senha)
         Clicar(c.btnUsarC)
     End Sub
 
@@ -79,16 +84,12 @@ Public Class CreditosTests
         Assert.True(c.PPedNaoE.Visible)
 
         Modais.Responder()
-        Digitar(c.TBSenha, "12345678")
-        Clicar(c.btnLimpar)
-        DigitarImagem(c, c.Captcha1.CaptchaText)
+        Identificar(c, "12345678")
         Clicar(c.btnRefazer)
         Assert.Contains("insuficiente", Modais.Mensagens.Last())
 
         Modais.Responder(DialogResult.Yes)
-        Digitar(c.TBSenha, "12345678")
-        Clicar(c.btnLimpar)
-        DigitarImagem(c, c.Captcha1.CaptchaText)
+        Identificar(c, "12345678")
         Clicar(c.btnCancelar)
         Assert.False(c.PPedNaoE.Visible)
         Assert.Equal("S", tbCentss.Rows(2).Item(0))
@@ -96,13 +97,8 @@ Public Class CreditosTests
 
     <Fact>
     Public Sub Com_creditos_pagos_a_convalidacao_assina_as_notas_como_pagas()
-        Dim c = SuaConta()
-        PegaKR.webserv.Pago = True
-        Try
-            Pedir(c, "12345678")
-        Finally
-            PegaKR.webserv.Pago = False
-        End Try
+        BovespaTests.DuasNotas()
+        ConvalidarComCreditosPagos()
         Assert.Contains(Modais.Mensagens, Function(m) m.Contains("CONCLUIDA"))
         Assert.Equal("S", tbCentss.Rows(2).Item(0))
         For Each operacao As DataRow In tbOper2.Rows
@@ -114,10 +110,7 @@ End Class
 
 Public Class BonusTests
     Private Shared Function Bonus() As TaltaZo.F1Bonus
-        Programa.NovaUnidade()
-        Modais.Responder()
-        Programa.Iniciar().RBLiEAceito.Checked = True
-        Programa.Iniciar().BonusToolStripMenuItem.PerformClick()
+        Programa.IniciarComTermosAceitos().BonusToolStripMenuItem.PerformClick()
         Return TaltaZo.My.MyProject.Forms.F1Bonus
     End Function
 

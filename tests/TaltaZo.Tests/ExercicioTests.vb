@@ -5,10 +5,7 @@ Public Class ExercicioTests
 
     ''' <summary>A second start, with the terms accepted, and a new exercise of Fulano for last year.</summary>
     Friend Shared Function AbrirNovo(Optional ByVal nome As String = "Fulano") As TaltaZo.F1Principal
-        Programa.NovaUnidade()
-        Modais.Responder()
-        Programa.Iniciar().RBLiEAceito.Checked = True
-        Dim f = Programa.Iniciar()
+        Dim f = Programa.IniciarComTermosAceitos()
         Novo(f, nome, Ano)
         Return f
     End Function
@@ -43,10 +40,7 @@ Public Class ExercicioTests
 
     <Fact>
     Public Sub Abrir_sem_pasta_de_investidor_avisa()
-        Programa.NovaUnidade()
-        Modais.Responder()
-        Programa.Iniciar().RBLiEAceito.Checked = True
-        Dim f = Programa.Iniciar()
+        Dim f = Programa.IniciarComTermosAceitos()
         f.Abrir_ToolStripMenutem2.PerformClick()
         Assert.Contains("Não há pasta de investidor", Modais.Mensagens.Single())
     End Sub

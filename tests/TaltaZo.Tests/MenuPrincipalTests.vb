@@ -126,10 +126,7 @@ Public Class MenuPrincipalTests
 
     <Fact>
     Public Sub Resumo_saiba_mais_e_roteiro_abrem_e_fecham()
-        Programa.NovaUnidade()
-        Modais.Responder()
-        Programa.Iniciar().RBLiEAceito.Checked = True
-        Dim f = Programa.Iniciar()
+        Dim f = Programa.IniciarComTermosAceitos()
         f.UmResumoDoProgramaToolStripMenuItem.PerformClick()
         Assert.True(TaltaZo.My.MyProject.Forms.F1Exercicio.Visible)
         Dim resumo = TaltaZo.My.MyProject.Forms.F1Exercicio
@@ -148,10 +145,7 @@ Public Class MenuPrincipalTests
 
     <Fact>
     Public Sub Eventos_do_mercado_abrem_com_seus_textos()
-        Programa.NovaUnidade()
-        Modais.Responder()
-        Programa.Iniciar().RBLiEAceito.Checked = True
-        Dim f = Programa.Iniciar()
+        Dim f = Programa.IniciarComTermosAceitos()
         f.SubscriçãoDeAçõesToolStripMenuItem.PerformClick()
         Assert.StartsWith("Subscrição é", TaltaZo.My.MyProject.Forms.F4Subscricao.lbSubscricao.Text)
         f.BonificaçãoToolStripMenuItem.PerformClick()
@@ -177,10 +171,7 @@ Public Class MenuPrincipalTests
 
     <Fact>
     Public Sub Outras_informacoes_mostram_termos_DARF_LEIA_ME_e_versao()
-        Programa.NovaUnidade()
-        Modais.Responder()
-        Programa.Iniciar().RBLiEAceito.Checked = True
-        Dim f = Programa.Iniciar()
+        Dim f = Programa.IniciarComTermosAceitos()
         f.TermosToolStripMenuItem.PerformClick()
         Assert.True(f.PanelTer.Visible)
         Assert.False(f.MenuStrip1.Enabled)
@@ -196,10 +187,7 @@ Public Class MenuPrincipalTests
 
     <Fact>
     Public Sub Comandos_sem_exercicio_aberto_pedem_que_se_abra_um()
-        Programa.NovaUnidade()
-        Modais.Responder()
-        Programa.Iniciar().RBLiEAceito.Checked = True
-        Dim f = Programa.Iniciar()
+        Dim f = Programa.IniciarComTermosAceitos()
         Dim itens As ToolStripItem() = {f.FazerBackupToolStripMenuItem, f.PendênciasToolStripMenuItem, f.GravarLEMBRETEToolStripMenuItem,
             f.ToolAnalisar, f.ToolApagar, f.ToolImprimir, f.ToolPDF, f.ToolCarteira, f.NotaBovespaToolStripMenuItem, f.NotaBMeFToolStripMenuItem,
             f.PosiçãoInicialToolStripMenuItem, f.PrejuízoACompensarToolStripMenuItem, f.InserirOutrasDespesasToolStripMenuItem,

@@ -15,6 +15,14 @@ Public Module Programa
         Return Path.Combine(c, "TaltaZo")
     End Function
 
+    ''' <summary>A new drive C:, a first start whose terms are accepted, then the second start.</summary>
+    Public Function IniciarComTermosAceitos() As TaltaZo.F1Principal
+        NovaUnidade()
+        Modais.Responder()
+        Iniciar().RBLiEAceito.Checked = True
+        Return Iniciar()
+    End Function
+
     ''' <summary>
     ''' Closes every window, gives Module1 its start values again, as a new process has them, and
     ''' shows the start form, whose Load runs as at a user's start.
