@@ -53,7 +53,9 @@ Public Class ApuracaoTests
         Assert.Equal(25.0, CDbl(PosicaoFinal()("Vr.Médio")))
 
         TaltaZo.My.MyProject.Forms.F1Principal.DesempenhoDosNegociosToolStripMenuItem.PerformClick()
+        ' Volume 2.500,00 + 1.300,00; the month's taxable result is nil, its 50,00 being exempt.
         Assert.Equal(3800.0, CDbl(TaltaZo.My.MyProject.Forms.F5Desempenho.DGV.Rows(0).Cells(1).Value))
+        Assert.Equal(0.0, CDbl(TaltaZo.My.MyProject.Forms.F5Desempenho.DGV.Rows(2).Cells(1).Value))
 
         a.TabControl1.SelectedIndex = 2
         Clicar(a.btnSimular)

@@ -4,10 +4,6 @@ Imports TaltaZo.Module1
 Public Class DadosTests
     Private Shared ReadOnly Ano As Integer = Today.Year - 1
 
-    Private Shared Function Dump(ByVal t As DataTable) As String
-        Return t.TableName & ": " & String.Join(" / ", t.Rows.Cast(Of DataRow)().Select(Function(r) String.Join("|", r.ItemArray)))
-    End Function
-
     Friend Shared Sub LinhaDaPosicao(ByVal p As TaltaZo.F3PosicaoInicial, ByVal cv As String, ByVal mercado As String, ByVal prazo As String, ByVal item As String, ByVal qtd As String, ByVal valor As String)
         Digitar(p.CBoxCV, cv)
         Digitar(p.CBoxTipoM, mercado)
