@@ -406,7 +406,7 @@ Partial Public Class F3NCorretagem
         VALOR_LIQ_DA_NOTA()
     End Sub
 
-    Private Sub CBoxDC3_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CBoxDC3.TextChanged
+    Private Sub CBoxDC3_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CBoxDC3.TextChanged, CBoxDC3.Leave
         VALOR_LIQ_DA_NOTA()
     End Sub
 

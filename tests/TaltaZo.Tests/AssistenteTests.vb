@@ -14,10 +14,8 @@ Public Class AssistenteTests
     Private Shared Sub Fechar(ByVal n As TaltaZo.F3NCorretagem, ByVal valor As String, ByVal dc As String)
         Digitar(n.TBoxBOVE, "0,00")
         Digitar(n.TBoxCorr, "0,00")
-        ' Under Mono a combo cleared by the form and given back the item it had selected raises no
-        ' TextChanged, so the D/C goes in before the amount whose change works the totals out.
-        Digitar(n.CBoxDC3, dc)
         Digitar(n.TBoxCBLC, valor)
+        Digitar(n.CBoxDC3, dc)
         Digitar(n.TBoxVLiqNota, valor)
         Digitar(n.CBoxDC2, dc)
         Modais.Responder(DialogResult.Yes, DialogResult.Yes, DialogResult.Yes)
