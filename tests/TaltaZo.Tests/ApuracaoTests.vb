@@ -106,7 +106,7 @@ Public Class ApuracaoTests
         tbOper2.Rows(0)(12) = BCcl.KR1("violada")
         TaltaZo.My.MyProject.Forms.F5Apuracao.Close()
         f.Fechar_ToolStripMenuItem.PerformClick()
-        Dim arquivo As String = IO.Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", CStr(Today.Year - 1), "Fulano_" & (Today.Year - 1) & ".xml")
+        Dim arquivo As String = ArquivoDoExercicio()
         Modais.Responder(DialogResult.OK, arquivo)
         f.Abrir_ToolStripMenutem2.PerformClick()
         Modais.Responder()

@@ -53,9 +53,8 @@ Public Class BovespaTests
         Assert.Equal(2, tbNotas2.Rows.Count)
         Assert.Equal(2, tbOper2.Rows.Count)
         Assert.Equal("50", Quantidade("PETR4"))
-        Dim pasta As String = IO.Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", Ano)
-        Assert.Contains("PETR4", IO.File.ReadAllText(IO.Path.Combine(pasta, "Fulano_" & Ano & ".xml")))
-        Assert.Contains("PETR4", IO.File.ReadAllText(IO.Path.Combine(pasta, "aa_Backup_de_Fulano_" & Ano & ".xml")))
+        Assert.Contains("PETR4", IO.File.ReadAllText(ArquivoDoExercicio()))
+        Assert.Contains("PETR4", IO.File.ReadAllText(BackupDoExercicio()))
     End Sub
 
     Friend Shared Function Quantidade(ByVal item As String) As String

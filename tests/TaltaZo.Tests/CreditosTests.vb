@@ -168,7 +168,7 @@ Public Class ConvalidacaoInterrompidaTests
         Interromper(tb2Odide)
         WRITE_XML_NO_ARQUIVO()
         ds2.WriteXml("C:\TaltaZo\aabcini.xml")
-        Dim arquivo As String = IO.Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", CStr(Today.Year - 1), "Fulano_" & (Today.Year - 1) & ".xml")
+        Dim arquivo As String = ArquivoDoExercicio()
 
         Modais.Responder()
         Dim f = Programa.Iniciar()

@@ -51,7 +51,7 @@ Public Class DadosTests
         TaltaZo.My.MyProject.Forms.F5Apuracao.Close()
         f.Fechar_ToolStripMenuItem.PerformClick()
 
-        Modais.Responder(DialogResult.OK, IO.Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", CStr(Ano), "Fulano_" & Ano & ".xml"))
+        Modais.Responder(DialogResult.OK, ArquivoDoExercicio())
         f.Abrir_ToolStripMenutem2.PerformClick()
         f.PosiçãoInicialToolStripMenuItem.PerformClick()
         Modais.Responder()
@@ -84,7 +84,7 @@ Public Class DadosTests
         Dim final As String() = tbLPrejF.Rows(0).ItemArray.Take(3).Select(Function(v) v.ToString()).ToArray()
         f.Fechar_ToolStripMenuItem.PerformClick()
 
-        Modais.Responder(DialogResult.OK, IO.Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", CStr(Ano), "Fulano_" & Ano & ".xml"))
+        Modais.Responder(DialogResult.OK, ArquivoDoExercicio())
         f.Abrir_ToolStripMenutem2.PerformClick()
         f.PrejuízoACompensarToolStripMenuItem.PerformClick()
         Modais.Responder()
@@ -146,7 +146,7 @@ Public Class DadosTests
     Public Sub Extrato_filtrado_vai_para_as_tabelas_por_tipo()
         ExercicioTests.AbrirNovo().DividendosEJurosRecebidos.PerformClick()
         Dim x = TaltaZo.My.MyProject.Forms.F3Extrato
-        Dim arquivo As String = IO.Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", CStr(Ano), "extrato.txt")
+        Dim arquivo As String = NaPastaDoExercicio("extrato.txt")
         IO.File.WriteAllText(arquivo, String.Join(vbCrLf, {"CORRETORA XP - EXTRATO DE CONTA CORRENTE", "SALDO ANTERIOR 1.247,06",
             "15/03 DIVIDENDOS PETR4 120,00 1.367,06", "16/03 TAXA CUSTODIA 12,50 1.354,56", "20/03 JUROS S/CAPITAL ITUB4 30,00 1.384,56"}), Text.Encoding.UTF8)
         Modais.Responder(arquivo)
@@ -221,7 +221,7 @@ Public Class DadosTests
         Assert.Equal("PETR3", tbPosIni.Rows(0)("Item-Ati"))
         Assert.Equal("150", BovespaTests.Quantidade("PETR3"))
         Assert.Empty(tbItemAt.Select("[Item.Ativo] = 'PETR4'"))
-        Assert.Contains("PETR3", IO.File.ReadAllText(IO.Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", CStr(Ano), "Fulano_" & Ano & ".xml")))
+        Assert.Contains("PETR3", IO.File.ReadAllText(ArquivoDoExercicio()))
     End Sub
 
     <Fact>
@@ -249,6 +249,6 @@ Public Class DadosTests
         Assert.Equal(nova, tbDtExer.Rows(3)(0))
         Assert.Equal(nova, sDExe(3))
         Assert.Contains("A data foi alterada", Modais.Mensagens.Last())
-        Assert.Contains(nova, IO.File.ReadAllText(IO.Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", CStr(Ano), "Fulano_" & Ano & ".xml")))
+        Assert.Contains(nova, IO.File.ReadAllText(ArquivoDoExercicio()))
     End Sub
 End Class

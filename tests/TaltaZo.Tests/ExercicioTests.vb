@@ -24,15 +24,14 @@ Public Class ExercicioTests
     <Fact>
     Public Sub Novo_Fechar_e_Abrir_o_exercicio()
         Dim f = AbrirNovo()
-        Dim pasta As String = Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", Ano)
-        Assert.True(File.Exists(Path.Combine(pasta, "Fulano_" & Ano & ".xml")))
-        Assert.True(File.Exists(Path.Combine(pasta, "aa_Backup_de_Fulano_" & Ano & ".xml")))
+        Assert.True(File.Exists(ArquivoDoExercicio()))
+        Assert.True(File.Exists(BackupDoExercicio()))
         Assert.Contains("Fulano_" & Ano, f.Lb_Ex_Aberto.Text)
 
         f.Fechar_ToolStripMenuItem.PerformClick()
         Assert.Contains("nenhum", f.Lb_Ex_Aberto.Text)
 
-        Modais.Responder(DialogResult.OK, Path.Combine(pasta, "Fulano_" & Ano & ".xml"))
+        Modais.Responder(DialogResult.OK, ArquivoDoExercicio())
         f.Abrir_ToolStripMenutem2.PerformClick()
         Assert.Contains("Fulano_" & Ano, f.Lb_Ex_Aberto.Text)
         Assert.Equal("Fulano_" & Ano & ".xml", TaltaZo.Module1.ArqSelec)

@@ -65,7 +65,7 @@ Public Class FuturoTests
         Assert.Equal("FUTURO", op("Mercado"))
         Assert.Equal("WINJ20C1", op("Item.Ativo"))
         Assert.Equal("1", BovespaTests.Quantidade("WINJ20C1"))
-        Assert.Contains("WINJ20C1", IO.File.ReadAllText(IO.Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", Ano, "Fulano_" & Ano & ".xml")))
+        Assert.Contains("WINJ20C1", IO.File.ReadAllText(ArquivoDoExercicio()))
     End Sub
 
     <Fact>

@@ -5,7 +5,7 @@ Public Class ImportacaoTests
 
     Friend Shared Function ArquivoDeNotas() As String
         Dim dia As String = BovespaTests.DiaDeMarco(0) & "/03/" & Ano
-        Dim arquivo As String = IO.Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", Ano, "notas.txt")
+        Dim arquivo As String = NaPastaDoExercicio("notas.txt")
         IO.File.WriteAllText(arquivo, String.Join(vbCrLf, {
             "NOTA DE CORRETAGEM",
             "NR. NOTA FOLHA DATA PREGAO",
@@ -68,7 +68,7 @@ Public Class ImportacaoTests
         Dim f = ExercicioTests.AbrirNovo()
         f.ToolBOVESPA.PerformClick()
         Dim n = TaltaZo.My.MyProject.Forms.F3NCorretagem
-        Dim arquivo As String = IO.Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", Ano, "infocei.txt")
+        Dim arquivo As String = NaPastaDoExercicio("infocei.txt")
         IO.File.WriteAllText(arquivo, String.Join(vbCrLf, {"Data Negócio C/V Mercado Prazo Código Especificação do Ativo Quantidade Preço Valor Total",
             BovespaTests.DiaDeMarco(0) & "/03/" & Ano & " C Mercado a Vista PETR4 PETROBRAS PN 100 25,00 2.500,00", "Total 2.500,00"}))
         Modais.Responder(arquivo)
@@ -89,7 +89,7 @@ Public Class ImportacaoTests
     Public Sub Planilha_xls_e_recusada()
         ExercicioTests.AbrirNovo().ToolBOVESPA.PerformClick()
         Dim n = TaltaZo.My.MyProject.Forms.F3NCorretagem
-        n.TBoxArquivo.Text = IO.Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", Ano, "notas.xls")
+        n.TBoxArquivo.Text = NaPastaDoExercicio("notas.xls")
         Clicar(n.btnFiltrarDados)
         Assert.Contains("arquivos de TEXTO", Modais.Mensagens.Single())
         Assert.Equal(0, tbNotas2.Rows.Count)
@@ -148,7 +148,7 @@ Public Class ImportacaoTests
         Assert.Contains(Modais.Mensagens, Function(m) m.Contains("BOVESPA"))
         Assert.Equal(0, tbNotaFu.Rows.Count)
 
-        Dim arquivo As String = IO.Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", Ano, "bmf.txt")
+        Dim arquivo As String = NaPastaDoExercicio("bmf.txt")
         IO.File.WriteAllText(arquivo, String.Join(vbCrLf, {
             "NOTA DE CORRETAGEM",
             "NR. NOTA FOLHA DATA PREGAO",

@@ -65,7 +65,7 @@ Public Class ImpressaoDosFormulariosTests
 
         f.DividendosEJurosRecebidos.PerformClick()
         Dim x = TaltaZo.My.MyProject.Forms.F3Extrato
-        Dim arquivo As String = IO.Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", CStr(Today.Year - 1), "extrato.txt")
+        Dim arquivo As String = NaPastaDoExercicio("extrato.txt")
         IO.File.WriteAllText(arquivo, "SALDO ANTERIOR 1.000,00" & vbCrLf & "15/03 DIVIDENDOS PETR4 120,00 1.120,00")
         Modais.Responder(arquivo)
         Clicar(x.btnProcurarArquivo)

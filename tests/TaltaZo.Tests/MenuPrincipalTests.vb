@@ -4,18 +4,6 @@ Imports TaltaZo.Module1
 Public Class MenuPrincipalTests
     Private Shared ReadOnly Ano As String = CStr(Today.Year - 1)
 
-    Private Shared Function Pasta() As String
-        Return Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", Ano)
-    End Function
-
-    Private Shared Function Dados() As String
-        Return Path.Combine(Pasta(), "Fulano_" & Ano & ".xml")
-    End Function
-
-    Private Shared Function Backup() As String
-        Return Path.Combine(Pasta(), "aa_Backup_de_Fulano_" & Ano & ".xml")
-    End Function
-
     <Fact>
     Public Sub Novo_grava_as_tabelas_padrao_e_recusa_nome_curto_e_ano_antigo()
         Dim f = ExercicioTests.AbrirNovo()
@@ -43,8 +31,8 @@ Public Class MenuPrincipalTests
     Public Sub Abrir_recusa_arquivo_fora_do_padrao()
         Dim f = ExercicioTests.AbrirNovo()
         f.Fechar_ToolStripMenuItem.PerformClick()
-        File.WriteAllText(Path.Combine(Pasta(), "x.xml"), "<x/>")
-        Modais.Responder(DialogResult.OK, Path.Combine(Pasta(), "x.xml"))
+        File.WriteAllText(NaPastaDoExercicio("x.xml"), "<x/>")
+        Modais.Responder(DialogResult.OK, NaPastaDoExercicio("x.xml"))
         f.ToolAbrir.PerformClick()
         Assert.Equal(2, Modais.Mensagens.Count)
         Assert.Contains("nenhum", f.Lb_Ex_Aberto.Text)
@@ -55,8 +43,8 @@ Public Class MenuPrincipalTests
         Dim f = ExercicioTests.AbrirNovo()
         tbLembre.Rows.Add("lembrete ao fechar")
         f.Close()
-        Assert.Contains("lembrete ao fechar", File.ReadAllText(Dados()))
-        Assert.Contains("lembrete ao fechar", File.ReadAllText(Backup()))
+        Assert.Contains("lembrete ao fechar", File.ReadAllText(ArquivoDoExercicio()))
+        Assert.Contains("lembrete ao fechar", File.ReadAllText(BackupDoExercicio()))
     End Sub
 
     <Fact>
@@ -64,7 +52,7 @@ Public Class MenuPrincipalTests
         Dim f = ExercicioTests.AbrirNovo()
         tbLembre.Rows.Add("lembrete ao sair")
         f.SairToolStripMenuItem.PerformClick()
-        Assert.Contains("lembrete ao sair", File.ReadAllText(Backup()))
+        Assert.Contains("lembrete ao sair", File.ReadAllText(BackupDoExercicio()))
     End Sub
 
     <Fact>
@@ -73,7 +61,7 @@ Public Class MenuPrincipalTests
         tbLembre.Rows.Add("lembrete do backup")
         WRITE_XML_NO_ARQUIVO()
         f.FazerBackupToolStripMenuItem.PerformClick()
-        Assert.Equal(File.ReadAllText(Dados()), File.ReadAllText(Backup()))
+        Assert.Equal(File.ReadAllText(ArquivoDoExercicio()), File.ReadAllText(BackupDoExercicio()))
         Assert.Contains("foi atualizado", Modais.Mensagens.Last())
     End Sub
 
@@ -81,13 +69,13 @@ Public Class MenuPrincipalTests
     Public Sub Substituir_pelo_backup_guarda_o_original_e_recusa_o_proprio_backup()
         Dim f = ExercicioTests.AbrirNovo()
         f.Fechar_ToolStripMenuItem.PerformClick()
-        File.AppendAllText(Dados(), "danificado")
-        Modais.Responder(DialogResult.OK, Dados(), DialogResult.Yes)
+        File.AppendAllText(ArquivoDoExercicio(), "danificado")
+        Modais.Responder(DialogResult.OK, ArquivoDoExercicio(), DialogResult.Yes)
         f.SubstituirOArquivoDeDadosToolStripMenuItem.PerformClick()
-        Assert.True(File.Exists(Path.Combine(Pasta(), "_Substituido_pelo_Backup.dat")))
-        Assert.Equal(File.ReadAllText(Backup()), File.ReadAllText(Dados()))
+        Assert.True(File.Exists(NaPastaDoExercicio("_Substituido_pelo_Backup.dat")))
+        Assert.Equal(File.ReadAllText(BackupDoExercicio()), File.ReadAllText(ArquivoDoExercicio()))
 
-        Modais.Responder(DialogResult.OK, Backup())
+        Modais.Responder(DialogResult.OK, BackupDoExercicio())
         f.SubstituirOArquivoDeDadosToolStripMenuItem.PerformClick()
         Assert.Contains(Modais.Mensagens, Function(m) m.Contains("não pode ser o arquivo Backup"))
     End Sub
@@ -114,7 +102,7 @@ Public Class MenuPrincipalTests
         l.TBAviso.Text = "conferir a nota 1001"
         l.btnAdici.PerformClick()
         f.Fechar_ToolStripMenuItem.PerformClick()
-        Modais.Responder(DialogResult.OK, Dados())
+        Modais.Responder(DialogResult.OK, ArquivoDoExercicio())
         f.Abrir_ToolStripMenutem2.PerformClick()
         Assert.Equal("conferir a nota 1001", tbLembre.Rows(0).Item(0))
         f.ToolLembrete.PerformClick()

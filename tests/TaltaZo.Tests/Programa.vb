@@ -15,6 +15,21 @@ Public Module Programa
         Return Path.Combine(c, "TaltaZo")
     End Function
 
+    ''' <summary>A file in the folder of Fulano's exercise of last year, on the current drive C:.</summary>
+    Public Function NaPastaDoExercicio(ByVal nome As String) As String
+        Return Path.Combine(Environment.GetEnvironmentVariable("DRIVE_C"), "TaltaZo", "Fulano", CStr(Today.Year - 1), nome)
+    End Function
+
+    ''' <summary>The data file of Fulano's exercise of last year.</summary>
+    Public Function ArquivoDoExercicio() As String
+        Return NaPastaDoExercicio("Fulano_" & (Today.Year - 1) & ".xml")
+    End Function
+
+    ''' <summary>The backup the program keeps of that data file.</summary>
+    Public Function BackupDoExercicio() As String
+        Return NaPastaDoExercicio("aa_Backup_de_Fulano_" & (Today.Year - 1) & ".xml")
+    End Function
+
     ''' <summary>A new drive C:, a first start whose terms are accepted, then the second start.</summary>
     Public Function IniciarComTermosAceitos() As TaltaZo.F1Principal
         NovaUnidade()
