@@ -66,9 +66,9 @@ Public Class F1Pendencias
 
         Call MOSTRA_REGISTROS()
 
-        ' This runs after MOSTRA_REGISTROS so the caller's choice overrides the visibility set
-        ' there. The flag is cleared so it affects only this opening.
-        If sMostBtn = "nao" Then btnUsarCr.Visible = False Else btnUsarCr.Visible = True
+        ' This runs after MOSTRA_REGISTROS so the caller can hide a button shown there. The flag is
+        ' cleared so it affects only this opening.
+        If sMostBtn = "nao" Then btnUsarCr.Visible = False
         sMostBtn = ""
 
     End Sub
