@@ -321,7 +321,7 @@ Partial Public Class F1Principal
                         Dim NumS As Integer = VetB.Count
                         ' Only a record with exactly 11 fields replaces ArrP2. With any other
                         ' count, ArrP2 still holds the previous row's values and the test below
-                        ' runs on those.
+                        ' is skipped for that row.
                         If NumS = 11 Then
                             For i = 0 To NumS - 1
                                 ArrP2(i) = VetB(i)
@@ -330,7 +330,7 @@ Partial Public Class F1Principal
                         VetB = Nothing
                         ' A record counts as interrupted when field 7 is "sim" and field 8 is "em
                         ' processo". Fields 2 to 6 only fill in the message text.
-                        If ArrP2(7) = "sim" And ArrP2(8) = "em processo" Then
+                        If NumS = 11 AndAlso ArrP2(7) = "sim" AndAlso ArrP2(8) = "em processo" Then
                             If sJaMostrou = "sim" Then
                                 ' From the second warning on, this short notice comes first so the
                                 ' user knows another message follows.
