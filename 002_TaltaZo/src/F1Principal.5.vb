@@ -118,7 +118,7 @@ Partial Public Class F1Principal
         ' column is known.
         tbLetras.Rows.Add(New Object() {"01", "F", "A", "M"})
         tbLetras.Rows.Add(New Object() {"02", "G", "B", "N"})
-        tbLetras.Rows.Add(New Object() {"03", "H", "C", "0"})
+        tbLetras.Rows.Add(New Object() {"03", "H", "C", "O"})
         tbLetras.Rows.Add(New Object() {"04", "J", "D", "P"})
         tbLetras.Rows.Add(New Object() {"05", "K", "E", "Q"})
         tbLetras.Rows.Add(New Object() {"06", "M", "F", "R"})
