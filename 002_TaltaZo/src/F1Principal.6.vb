@@ -751,9 +751,19 @@ Reinici:                        strtext2 = "F"
                     End With
                     '-----
                 Catch Excep As Exception
-                    ' Any exception above ends here: only the message is shown and the loop ends.
-                    ' Fields already assigned, such as ArqSelec, keep their values.
+                    ' Any exception above ends here: the message is shown, the loop ends, and no
+                    ' exercise is left open.
                     MessageBox.Show(Excep.Message)
+                    ArqSelec = "nenhum"
+                    sArqSXml = "nenhum"
+                    AnoExeAn = ""
+                    AnoExerc = ""
+                    Investidor = ""
+                    ToolStripLabel5.Text = "Exercício aberto:  nenhum"
+                    Lb_Ex_Aberto.Text = "Exercício aberto:  nenhum"
+                    LbAbraUm.Visible = True
+                    LIMPAR_TODAS_AS_TABELAS()
+                    F6Processando.Close()
                 Finally
                     ' This also closes the reader when an exception came before the explicit Close
                     ' calls.
