@@ -175,13 +175,14 @@ Partial Public Class F1Principal
             'Perform the decryption.  This process will leave null
             ' charcters in the cleartext byte array.
             objCryptoStream.Read(bytTemp, 0, bytTemp.Length)
-            objCryptoStream.FlushFinalBlock()
+            If objCryptoStream.CanWrite Then objCryptoStream.FlushFinalBlock()
 
             'Close the streams.
             objMemoryStream.Close()
             objCryptoStream.Close()
 
         Catch ex As Exception
+            Throw
         End Try
 
         'Convert the byte data to a string and return it.  Strip the nulls
@@ -197,7 +198,7 @@ Partial Public Class F1Principal
         Dim strNullFreeString As String = vstrStringWithNulls
 
         Do While intPosition > 0
-            intPosition = InStr(intPosition, vstrStringWithNulls, vbNullChar)
+            intPosition = InStr(intPosition, strNullFreeString, vbNullChar)
             If intPosition > 0 Then
                 strTemp = strNullFreeString
                 strNullFreeString = Strings.Left(strTemp, intPosition - 1) & _
