@@ -145,7 +145,11 @@ SUBST_NOVAMENTE:
                 Return
 
             Catch ex As Exception
-
+                ArqSelec = "nenhum"
+                sArqSXml = "nenhum"
+                AnoExerc = ""
+                Investidor = ""
+                MsgBox("Não foi possível substituir o arquivo de dados pelo Backup. " & vbCrLf & vbCrLf & ex.Message)
             Finally
                 If Not sr Is Nothing Then sr.Close()
             End Try
@@ -645,6 +649,8 @@ PULAR:
                 g.DrawString("mediante pedido, conforme IN-SRF 600/2005.", f, Brushes.Black, 70, 1078)
             End If
         End If
+
+        f.Dispose() : f1.Dispose() : f2.Dispose() : f3.Dispose()
 
     End Sub
 
