@@ -7,6 +7,7 @@ Partial Public Class F1Principal
         Dim TexyY As Integer = 0 : Dim TexxX As Integer = 0
         Dim Graphics = e.Graphics
 
+        If printFont IsNot Nothing Then printFont.Dispose()
         printFont = New Font("Arial", 8)
         Dim fARRIAL_12_Negrito As New Font("Arial", 12, FontStyle.Bold)
         Dim fARRIAL_8_Negrito As New Font("Arial", 8, FontStyle.Bold)
@@ -87,6 +88,7 @@ Partial Public Class F1Principal
             ' Set to 1 so the counter is no longer 0. HasMorePages keeps its default of False, so
             ' the report stays one page.
             iLinhasImpressas = 1
+            fARRIAL_12_Negrito.Dispose() : fARRIAL_8_Negrito.Dispose() : fARRIAL_8.Dispose()
             Exit Sub
         End If
 
@@ -126,6 +128,7 @@ Partial Public Class F1Principal
         Else
             e.HasMorePages = False
         End If
+        fARRIAL_12_Negrito.Dispose() : fARRIAL_8_Negrito.Dispose() : fARRIAL_8.Dispose()
     End Sub
 
     ''' <summary>
@@ -237,6 +240,7 @@ Partial Public Class F1Principal
         Graphics.DrawString("O IRRF (da lei 11.033/04) é compensado mês a mês, primeiramente na tabela de Operações Comuns, e depois o saldo é trazido para FII.", fARRIAL_8, Brushes.Black, 70, 740)
         Graphics.DrawString("A coluna ""IRRF no mês"" só será lançada se houver ""Saldo IRRF da Lei 11.033/04"", e se aqui houver ""Imposto devido"".", fARRIAL_8, Brushes.Black, 70, 755)
         Graphics.DrawString("O saldo de IRRF que restar em dezembro poderá ser lançado em  ""Imposto Pago/Retido"", na Declaração de Ajuste Anual do IR.", fARRIAL_8, Brushes.Black, 70, 770)
+        fARRIAL_8_Negrito.Dispose() : fARRIAL_12_Negrito.Dispose() : fARRIAL_8.Dispose()
     End Sub
 
     Private Sub pd3_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles pd3.PrintPage
@@ -528,7 +532,7 @@ NOVAtentaAPAGAR:
             ' from the destination. File.Copy then throws IOException if
             ' _Substituido_pelo_Backup.dat already exists.
             If Sobrepor Then
-                File.Copy(CaminhoOrigem & ArqSelec, CaminhoDestino & "_Substituido_pelo_Backup.dat", True)
+                If File.Exists(CaminhoDestino & ArqSelec) Then File.Copy(CaminhoDestino & ArqSelec, CaminhoDestino & "_Substituido_pelo_Backup.dat", True)
             ElseIf Not File.Exists(CaminhoDestino & ArqSelec) Then
                 File.Copy(CaminhoOrigem & ArqSelec, CaminhoDestino & "_Substituido_pelo_Backup.dat", False)
             End If
