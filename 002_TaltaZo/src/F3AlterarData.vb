@@ -23,6 +23,7 @@ Public Class F3AlterarData
     End Sub
 
     Private Sub ListBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox1.SelectedIndexChanged
+        If Me.ListBox1.SelectedItem Is Nothing Then Exit Sub
         TBDia.Enabled = True
         Me.sDtAntig = Me.ListBox1.SelectedItem.ToString
         iL = Me.ListBox1.SelectedIndex
