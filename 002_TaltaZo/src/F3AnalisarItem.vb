@@ -243,14 +243,14 @@ Public Class F3AnalisarItem
                 If tbPosFin.Rows(iB1)(3).ToString = CBoxItem.Text Then
                     dVlp2 = tbPosFin.Rows(iB1)(5).ToString                              '// guarda a Posição Financeira original para preservá-la
                     dMed2 = tbPosFin.Rows(iB1)(6).ToString                              '// guarda o custo médio para preservá-lo
-                    ' Only the exact text "FUTURO" in column 1 skips the average price.
-                    If tbPosFin.Rows(iB1)(1).ToString = "FUTURO" Then                      '// é futuro?
+                    ' The exact text "FUTURO" in column 1, or a zero quantity, skips the average price.
+                    If tbPosFin.Rows(iB1)(1).ToString = "FUTURO" OrElse CDbl(tbPosFin.Rows(iB1)(4)) = 0 Then                      '// é futuro?
                         tbPosFin.Rows(iB1)(6) = ""                                  '// no futuro não tem custo médio de valor 
                     Else
                         ' Average price is the position value over the quantity with the sign
                         ' flipped: value -1500 and quantity 100 give 15.00, with separators per
-                        ' the current culture. A zero quantity makes the quotient infinite or NaN,
-                        ' and CDec then throws OverflowException.
+                        ' the current culture. A zero quantity does not reach this branch, since
+                        ' the quotient would be infinite or NaN.
                         tbPosFin.Rows(iB1)(6) = CDec(CDbl(tbPosFin.Rows(iB1)(5)) / CDbl(tbPosFin.Rows(iB1)(4)) * -1).ToString("N2")   '// o custo médio é a posição financeira dividido por quantidade
                     End If
                     If sMostra = "nao" Then
@@ -430,6 +430,7 @@ Public Class F3AnalisarItem
                 FontStyle.Bold, GraphicsUnit.Point)
         Dim fontTime As New Font("Arial", 8, _
                 FontStyle.Regular, GraphicsUnit.Point)
+        Dim sfCel As New StringFormat()
         iLinha = e.MarginBounds.Top               '//posição vertical inicial (margem superior)
         ' On later pages, operation rows start four font-heights below the top margin. The first
         ' page uses 26 plus the extra PI/PF lines.
@@ -486,11 +487,11 @@ Public Class F3AnalisarItem
             Dim iLin1 As Integer = DGV1.Rows.Count
             If iLin1 > 0 Then
                 If iLin1 > 1 Then
-                    iLinhasImptsNaTela = iLinhasImptsNaTela + 1
+                    iLinhasImptsNaTela = iLinhasImptsNaTela + iLin1 - 1
                 End If
                 Dim S0 As String
                 For iL1 = 0 To iLin1 - 1                    '//posição inicial
-                    iLinha = iLinha + (iL1 * 15)            '//salto (15 linhas) entre as linhas do bloco de dados nas Tabelas
+                    If iL1 > 0 Then iLinha = iLinha + 15 '//salto (15 linhas) entre as linhas do bloco de dados nas Tabelas
                     g.DrawString("PI -->", fontTPF, System.Drawing.Brushes.Black, _
                          70, iLinha)
                     g.DrawString(DGV1.Rows.Item(iL1).Cells(0).Value.ToString, fontTime, System.Drawing.Brushes.Black, _
@@ -526,11 +527,11 @@ Public Class F3AnalisarItem
             Dim iLin2 As Integer = DGV2.Rows.Count
             If iLin2 > 0 Then       '//posição Final
                 If iLin2 > 1 Then
-                    iLinhasImptsNaTela = iLinhasImptsNaTela + 1
+                    iLinhasImptsNaTela = iLinhasImptsNaTela + iLin2 - 1
                 End If
                 Dim S0 As String
                 For iL2 = 0 To iLin2 - 1
-                    iLinha = iLinha + (iL2 * 15)                    '//salto (15 linhas) entre as linhas do bloco de dados nas Tabelas
+                    If iL2 > 0 Then iLinha = iLinha + 15 '//salto (15 linhas) entre as linhas do bloco de dados nas Tabelas
                     g.DrawString("PF -->", fontTPF, System.Drawing.Brushes.Black, _
                          70, iLinha)
                     g.DrawString(DGV2.Rows.Item(iL2).Cells(0).Value.ToString, fontTime, System.Drawing.Brushes.Black, _
@@ -652,7 +653,7 @@ Public Class F3AnalisarItem
                     End Select
                     e.Graphics.DrawString(S3, printFont, _
                         System.Drawing.Brushes.Black, iPosHor, iLinha, _
-                        New StringFormat())
+                        sfCel)
                 Next
                 iLinhasImpressas = iLinhasImpressas + 1
                 iLinAtu = iLinAtu + 1
@@ -670,6 +671,11 @@ Public Class F3AnalisarItem
         Else
             e.HasMorePages = False
         End If
+        sfCel.Dispose()
+        fontTmon.Dispose()
+        fontTPF.Dispose()
+        fontTime.Dispose()
+        printFont.Dispose()
     End Sub
     ''' <summary>
     ''' Estimates a text's printed width from its character count so callers can right-align it.
@@ -807,7 +813,7 @@ Public Class F3AnalisarItem
                                 For iK1 = 0 To iCntIA - 1
                                     CBoxItem.Items.Add(tbItemAt.Rows(iK1)(2).ToString)
                                 Next iK1
-                                If iKursor < iCntIA - 1 Then
+                                If iKursor < iCntIA Then
                                     ' Setting Text to an item's text selects it, which refreshes
                                     ' the screen through SelectedIndexChanged. The item that
                                     ' followed the deleted one takes its position.
