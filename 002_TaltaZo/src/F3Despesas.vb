@@ -544,8 +544,8 @@ Public Class F3Despesas
     End Sub
 
     Private Sub TBDescricao_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TBDescricao.KeyPress
-        ' Keys are refused once the description reaches 24 characters.
-        If Len(TBDescricao.Text) >= 24 Then
+        ' Keys other than backspace are refused once the description reaches 24 characters.
+        If Len(TBDescricao.Text) >= 24 And e.KeyChar <> ChrW(Keys.Back) Then
             e.Handled = True
         End If
         If e.KeyChar = Convert.ToChar(13) Then
@@ -604,7 +604,7 @@ Public Class F3Despesas
             sCent = TBoxCred.Text
             tbCentss.Rows(0).Item(0) = sCent
             LbVrCuBC.Text = Format((CDbl(TBoxCred.Text) * CDbl(LBTarifa.Text)), "###,##0.00")
-            LbVrPCBC.Text = (CDbl(LbVrCuBC.Text) / CDbl(LbVrTotC.Text) * 100).ToString("N2")
+            If Not CDbl(LbVrTotC.Text) = 0 Then LbVrPCBC.Text = (CDbl(LbVrCuBC.Text) / CDbl(LbVrTotC.Text) * 100).ToString("N2")
             If LbIMPORT.Visible = True Then LbVrPCBC.Text = ""
         End If
     End Sub
@@ -684,6 +684,7 @@ Public Class F3Despesas
         Dim PrintFontMaior As Font
         Dim PrintFontMedia As Font
         Dim PrintFontNormal As Font
+        Dim sfCel As New StringFormat()
         fltTamPag = e.MarginBounds.Height / printFont.GetHeight(e.Graphics)
 
         With e.Graphics
@@ -693,6 +694,11 @@ Public Class F3Despesas
 
             If iCODes = 0 Then
                 .DrawString("Não há custos/despesas fora das notas.", PrintFontNormal, Brushes.Black, 70, 225)
+                PrintFontMaior.Dispose()
+                PrintFontMedia.Dispose()
+                PrintFontNormal.Dispose()
+                printFont.Dispose()
+                sfCel.Dispose()
                 Exit Sub
             End If
 
@@ -731,7 +737,7 @@ Public Class F3Despesas
                         Case 3
                             iPosCol = 530
                     End Select
-                    e.Graphics.DrawString(sDesp, printFont, Brushes.Black, iPosCol, iPosLinY, New StringFormat())
+                    e.Graphics.DrawString(sDesp, printFont, Brushes.Black, iPosCol, iPosLinY, sfCel)
                 Next i
                 iLinhasImpressas = iLinhasImpressas + 1
                 iPosLinX = iPosLinX + 1
@@ -742,6 +748,11 @@ Public Class F3Despesas
                 If iPosLinY > 1050 Then Exit Do
             Loop
         End With
+        PrintFontMaior.Dispose()
+        PrintFontMedia.Dispose()
+        PrintFontNormal.Dispose()
+        printFont.Dispose()
+        sfCel.Dispose()
         If iLinhasImpressas < iCODes Then
             e.HasMorePages = True
         Else
@@ -920,7 +931,7 @@ Public Class F3Despesas
             DGVTaxas.Columns(1).Width = 80
             DGVTaxas.Columns(2).Width = 97
             DGVTaxas.Columns(3).Width = 100
-            DGVTaxas.Rows(0).Selected = False
+            If DGVTaxas.Rows.Count > 0 Then DGVTaxas.Rows(0).Selected = False
             DGVTaxas.Columns(2).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             DGVTaxas.Columns(3).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
 
