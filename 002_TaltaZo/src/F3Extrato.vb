@@ -517,7 +517,8 @@ Public Class F3Extrato
                         dSaldo = dSaldoAn
                         ' When the line ends in a money token, that token is read as the new
                         ' balance and the one before it as the amount. The amount is a credit if
-                        ' previous balance + amount matches the balance within 0.001, and a debit
+                        ' previous balance + amount matches the balance within 0.001 (on a line
+                        ' with two money tokens a negative amount is a debit), and a debit
                         ' if previous balance - amount does. Example: a previous balance of
                         ' 1.000,00 with tokens "250,00 1.250,00" gives a credit of 250,00 and a
                         ' balance of 1.250,00. Money tokens before the last two are ignored.
@@ -541,7 +542,11 @@ Public Class F3Extrato
                                 ' unchanged. The row is still added, with type ND and no amount,
                                 ' and the next line is checked against the same earlier balance.
                                 If Math.Abs(dSaldo + dGraNat(0) - dGraNat(1)) < 0.001 Then
-                                    sDocFiscal = Format(dGraNat(0), "###,###,##0.00")
+                                    If dGraNat(0) < 0 Then
+                                        sCorret = Format(-dGraNat(0), "###,###,##0.00")
+                                    Else
+                                        sDocFiscal = Format(dGraNat(0), "###,###,##0.00")
+                                    End If
                                     dSaldoAn = dSaldo + dGraNat(0)
                                 ElseIf Math.Abs(dSaldo - dGraNat(0) - dGraNat(1)) < 0.001 Then
                                     sCorret = Format(dGraNat(0), "###,###,##0.00")
@@ -1188,6 +1193,7 @@ L1:
             Exit Sub
         End If
         LBLinha.Items.Clear()
+        iPosL = -1
         PaLinhas.Height = 580
         LBLinha.Height = 498
         PaLinhas.Visible = True
@@ -1571,6 +1577,8 @@ L1:
                         dSomaCre += CDbl(tbDividR.Rows(i).Item(4))
                     Next
                     TBoxTCre.Text = Format(dSomaCre, "###,###,##0.00")
+                Else
+                    TBoxTCre.Text = Format(0.0, "###,###,##0.00")
                 End If
 
             Case "JUR"
@@ -1583,6 +1591,8 @@ L1:
                         dSomaCre += CDbl(tbJurosR.Rows(i).Item(4))
                     Next
                     TBoxTCre.Text = Format(dSomaCre, "###,###,##0.00")
+                Else
+                    TBoxTCre.Text = Format(0.0, "###,###,##0.00")
                 End If
 
             Case "ALU"
@@ -1603,6 +1613,9 @@ L1:
                     Next
                     TBoxTDeb.Text = Format(dSomaDeb, "###,###,##0.00")
                     TBoxTCre.Text = Format(dSomaCre, "###,###,##0.00")
+                Else
+                    TBoxTDeb.Text = Format(0.0, "###,###,##0.00")
+                    TBoxTCre.Text = Format(0.0, "###,###,##0.00")
                 End If
 
         End Select
@@ -1766,6 +1779,7 @@ L1:
             Else
                 e.HasMorePages = False
             End If
+            printFontH.Dispose() : printFontT.Dispose() : printFontR.Dispose() : printFont.Dispose()
         End With
     End Sub
 
@@ -1866,7 +1880,7 @@ L1:
                     iPosL = 0
                 End If
                 Dim sLinha As String = LBLinha.Items(i)
-                If InStr(sLinha, TBPalavra.Text) > 0 Then
+                If InStr(1, sLinha, TBPalavra.Text, CompareMethod.Text) > 0 Then
                     sNumm = "sim"
                     iPosL = i
                     i = k - 1
