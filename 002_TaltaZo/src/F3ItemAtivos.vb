@@ -367,7 +367,7 @@ Public Class F3ItemAtivos
                                     Next
 
                                     If sProcC = "nao" Then
-                                        If tbOper2.Rows.Item(iQua).Item(2).ToString = "FUTURO" Then
+                                        If tbOper2.Rows.Item(iQua - 1).Item(2).ToString = "FUTURO" Then
                                             sProcV = "F"
                                         Else
                                             sProcV = "B"
