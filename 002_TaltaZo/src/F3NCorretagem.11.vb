@@ -122,7 +122,7 @@ Partial Public Class F3NCorretagem
                             Dim sJaTem As String = "nao"
                             If iCntNt2 > 0 Then
                                 Dim c As Integer
-                                For c = 0 To iCntNt2 - 1
+                                For c = 0 To tbNotas2.Rows.Count - 1
                                     If InStr(tbNotas2.Rows(c).Item(0).ToString, "P") = 1 Then
                                         sJaTem = "sim"
                                         Exit For
