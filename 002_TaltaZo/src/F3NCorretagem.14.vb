@@ -165,10 +165,10 @@ Partial Public Class F3NCorretagem
 
                         Exit Sub
                     ElseIf IsNumeric(sQtd1) Then
-                        ' CInt rounds a fractional entry to whole shares before the range check.
-                        sQtd1 = CStr(CInt(sQtd1))
+                        ' A fractional entry is rounded to whole shares before the range check.
+                        sQtd1 = CStr(Math.Round(CDbl(sQtd1)))
                         ' Accepted range is 1 up to the open quantity.
-                        If CInt(sQtd1) <= 0 Or CInt(sQtd1) > CInt(sQtTeTab) Then
+                        If CDbl(sQtd1) <= 0 Or CDbl(sQtd1) > CDbl(sQtTeTab) Then
                             MsgBox("Quantidade inválida  ")
                         Else
                             TB_Quant.Text = Format(CDbl(sQtd1), "###,###,##0")
