@@ -112,6 +112,9 @@ Partial Public Class F3NCorretagem
 
         For iPro = 0 To iCntOp - 1
 
+            'Vencimento posterior à "Data Limite": não gera nota
+            If CDate(tbAClon2.Rows(iPro).Item(1).ToString) > CDate(sDtLimit) Then Exit For
+
             ' This looks ahead one row so the summary step below knows whether this row ends its
             ' expiry group.
             If iPro < iCntOp - 1 Then
