@@ -188,7 +188,7 @@ Partial Public Class F3NCorretagem
         ' Splitting on single spaces means repeated spaces produce empty fields.
         sDivide = sCont.Split(" ")
         iDiv1 = sDivide.Count
-        If iDiv1 > 0 Then
+        If iDiv1 > 2 Then
             Dim iC1 As Integer
             Dim iaValor() As Object
 
