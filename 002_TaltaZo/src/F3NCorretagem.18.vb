@@ -354,7 +354,7 @@ Partial Public Class F3NCorretagem
                                 If (InStr(strNota_TMP, "CORRETAGEM") > 0 Or InStr(strNota_TMP, "CLEARING") > 0) And InStr(strNota_TMP, "DESPESAS") = 0 Then
                                     sPL_Corr = strNota_TMP.Split(New Char() {" "c})
                                     iPlit_Corr = sPL_Corr.Count
-                                    If sPL_Corr(iPlit_Corr - 1) = "D" And DINHEIRO(sPL_Corr(iPlit_Corr - 2)) = "SIM" Then
+                                    If sPL_Corr(iPlit_Corr - 1) = "D" AndAlso DINHEIRO(sPL_Corr(iPlit_Corr - 2)) = "SIM" Then
                                         LBLinha.SelectedIndex = iLCorr_TMP
                                         sPL_Corr_TMP = "sim"
                                         iLCorr_TMP = iLSeleTMP - 1
@@ -379,7 +379,7 @@ Partial Public Class F3NCorretagem
                                 If InStr(strNota_TMP, "OUTR") > 0 Or InStr(strNota_TMP, "TRIBUTOS") > 0 Then
                                     sPL_Outr = strNota_TMP.Split(New Char() {" "c})
                                     iPlit_Outr = sPL_Outr.Count
-                                    If DINHEIRO(sPL_Outr(iPlit_Outr - 2)) = "SIM" Then
+                                    If iPlit_Outr > 1 AndAlso DINHEIRO(sPL_Outr(iPlit_Outr - 2)) = "SIM" Then
                                         LBLinha.SelectedIndex = iLOutr_TMP
                                         sPL_Outr_TMP = "sim"
                                         iLOutr_TMP = iLSeleTMP - 1
@@ -529,7 +529,7 @@ Partial Public Class F3NCorretagem
                             If (InStr(strNota_TMP, "CORRETAGEM") > 0 Or InStr(strNota_TMP, "CLEARING") > 0) And InStr(strNota_TMP, "DESPESAS") = 0 Then
                                 sPL_Corr = strNota_TMP.Split(New Char() {" "c})
                                 iPlit_Corr = sPL_Corr.Count
-                                If sPL_Corr(iPlit_Corr - 1) = "D" And DINHEIRO(sPL_Corr(iPlit_Corr - 2)) = "SIM" Then
+                                If sPL_Corr(iPlit_Corr - 1) = "D" AndAlso DINHEIRO(sPL_Corr(iPlit_Corr - 2)) = "SIM" Then
                                     LBLinha.SelectedIndex = iLCorr_TMP
                                     sPL_Corr_TMP = "sim"
                                     iLCorr_TMP = iLSeleTMP - 1
@@ -552,7 +552,7 @@ Partial Public Class F3NCorretagem
                             If InStr(strNota_TMP, "OUTR") > 0 Or InStr(strNota_TMP, "TRIBUTOS") > 0 Then
                                 sPL_Outr = strNota_TMP.Split(New Char() {" "c})
                                 iPlit_Outr = sPL_Outr.Count
-                                If DINHEIRO(sPL_Outr(iPlit_Outr - 2)) = "SIM" Then
+                                If iPlit_Outr > 1 AndAlso DINHEIRO(sPL_Outr(iPlit_Outr - 2)) = "SIM" Then
                                     LBLinha.SelectedIndex = iLOutr_TMP
                                     sPL_Outr_TMP = "sim"
                                     iLOutr_TMP = iLSeleTMP - 1
