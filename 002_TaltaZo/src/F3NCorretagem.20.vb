@@ -50,6 +50,7 @@ Partial Public Class F3NCorretagem
         'inicio agrupar operações-----------------------------------------------------
         Dim vets() As String
         For p = 0 To iCntLido - 1 ' iCntLido é o numero de linhas lidas
+            Dim bOper As Boolean = False
             sOpera = tbLido.Rows(p)(1).ToString
             If sOpera = "" Then
                 p = iCntLido - 1
@@ -67,6 +68,7 @@ Partial Public Class F3NCorretagem
                             '"PRAZO", etiqueta opcional, podendo estar vazia
                             '"ITEM - ATIVO", etiqueta obrigatória
                             sDtPregao = vets(0)
+                            bOper = True
                             sCompVen = vets(1)
                             sTipoMer = vets(2)
                             ' For "TE" and "OP" markets, field 3 is the term and the asset moves
@@ -201,7 +203,7 @@ Partial Public Class F3NCorretagem
 
             ' Once the scan has ended, an empty trade date means no trade line followed the
             ' header.
-            If p = iCntLido - 1 Then 'fez uma loop ao longo do tbLido
+            If p = iCntLido - 1 And Not bOper Then 'fez uma loop ao longo do tbLido
                 If sDtPregao = "" Then
                     MsgBox("Não encontrou operação após a linha do cabeçalho.", MsgBoxStyle.Information Or MsgBoxStyle.OkOnly, "Não filtrou dados")
                     ProgressBar1.Visible = False
@@ -316,7 +318,7 @@ Partial Public Class F3NCorretagem
                             CB_Day.Text = sComumDT
                             TB_Quant.Text = sQuantid
                             TB_OpAju.Text = sVlrOper
-                            TBoxDC.Text = sDebCred
+                            TBoxDC.Text = "D"
                             ' The panel controls are filled and highlighted before TERMO is
                             ' called, and set back to white afterwards.
                             If TERMO(sQuantid, sItemAti) = "sim" Then
@@ -434,9 +436,9 @@ Inicio:
 
                 PREENCHER_VALOR_DAS_OPERACOES_E_VALOR_LIQUIDO()
 
-                ' In this branch p is below iCntLido - 1, so p + 1 is always a valid row. The next
+                ' On the last row there is no next line, so it is treated as empty. The next
                 ' line is read ahead to decide whether the current group goes on.
-                sOpera = tbLido.Rows(p + 1)(1).ToString
+                If p + 1 < iCntLido Then sOpera = tbLido.Rows(p + 1)(1).ToString Else sOpera = ""
                 If sOpera = "" Then
                     p = iCntLido - 1
                 Else                        'SE HOUVER DADOS NA LINHA
