@@ -440,7 +440,7 @@ Partial Public Class F3NCorretagem
 
 #Region "    Sub  -   LostFocus   TB_Quant"
     Private Sub TB_Quant_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles TB_Quant.LostFocus
-        If TB_Quant.Text <> "" Then
+        If IsNumeric(TB_Quant.Text) Then
             ' CDbl reads the culture-formatted text, so "1.500" from an earlier leave parses back
             ' to 1500.
             Dim valor As Double = CDbl(TB_Quant.Text)
@@ -449,6 +449,8 @@ Partial Public Class F3NCorretagem
                 TB_Quant.Text = ""
             Else : TB_Quant.Text = Format(valor, "###,###,##0")
             End If
+        Else
+            TB_Quant.Text = ""
         End If
     End Sub
 #End Region
