@@ -196,12 +196,11 @@ Partial Public Class F3NCorretagem
                         Exit Sub
                     Else
                         Dim sBadTLim As String = "nao"
-                        ' CB_Prazo must hold a whole number of days here. The accepted range is 10
-                        ' to 365, both ends inclusive.
-                        If CInt(CB_Prazo.Text) < 10 Then
+                        ' CB_Prazo should hold a whole number of days, and non-numeric text is
+                        ' treated as out of range. The accepted range is 10 to 365, both ends inclusive.
+                        If Not IsNumeric(CB_Prazo.Text) Then
                             sBadTLim = "sim"
-                        End If
-                        If CInt(CB_Prazo.Text) > 365 Then
+                        ElseIf CInt(CB_Prazo.Text) < 10 Or CInt(CB_Prazo.Text) > 365 Then
                             sBadTLim = "sim"
                         End If
 
