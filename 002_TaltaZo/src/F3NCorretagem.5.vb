@@ -584,7 +584,7 @@ Partial Public Class F3NCorretagem
 
                             If iStep = 2 Then
                                 ' Continue Do skips the store at the end of the loop, so the held
-                                ' line is written at step 3 or at the next title and keeps its
+                                ' line is written at step 3, at the next title or at the end of the file and keeps its
                                 ' place in file order. If another operation line comes first, the
                                 ' held line is dropped.
                                 sPLA = sLine 'guardando a linha seguinte à operação.
@@ -617,6 +617,13 @@ Partial Public Class F3NCorretagem
             Loop
 
             objReader.Close()
+
+            ' Writes the line still held after the last operation, if any.
+            If sPLA <> "" Then
+                tbLido.Rows.Add(iCntLinTxt, sPLA)
+                iCntLinTxt = iCntLinTxt + 1
+                sPLA = ""
+            End If
 
             ' Writes the last page's row if still pending.
             If sLinNtFoPr(0) <> "" Then
