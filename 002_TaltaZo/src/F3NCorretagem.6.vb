@@ -480,12 +480,12 @@ Deu_Certo:
             TBMes.Refresh()
             TBAno.Text = Mid(sTrcDta, 7, 4)
             TBAno.Refresh()
+            iLFlutua = CInt(sPess)
             ' A page with no operation block goes straight to the closing step.
             If sAchoIni = "" Then
                 GoTo Final_da_Nota
             End If
             sTmCnvTrm = "nao"
-            iLFlutua = CInt(sPess)
             iIniBOV = CInt(sAchoIni)
             iFimBOV = CInt(sAchoFim)
             For iNtz = iIniBOV To iFimBOV Step 1
@@ -747,6 +747,9 @@ Deu_Certo:
                                "EXEMPLO:  1-BOVESPA C VISTA PETROBRAS PN 200 33,45 6.690,00 D" + vbCrLf + "Por favor, abra o arquivo .txt e verifique.", MsgBoxStyle.Information, "Filtrando dados")
                         Exit Sub
                     End If
+                Else
+                    MsgBox("FILTRAGEM INTERROMPIDA" + vbCrLf + vbCrLf + "Há elementos estranhos na linha de operação " + sDtprey1 + ", que atrapalham a filtragem." + vbCrLf + "Por favor, abra o arquivo .txt e limpe a linha.", MsgBoxStyle.Information, "Filtrando dados")
+                    Exit Sub
                 End If
 
 
