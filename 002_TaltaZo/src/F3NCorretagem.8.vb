@@ -450,7 +450,7 @@ Partial Public Class F3NCorretagem
             MsgBox("O campo  ""Tot. SOMA""  está vazio.    ", _
                     vbOKOnly, "Verifique a nota em PDF de número " & TBoxNN.Text)
             TBoxBOVE.Focus()
-        ElseIf TBoxTDesp.Text = "" Then
+        ElseIf TBoxCorr.Text = "" Then
             MsgBox("O campo  ""Corretagem""  está vazio.   ", _
                     vbOKOnly, "Verifique a nota em PDF de número " & TBoxNN.Text)
             TBoxCorr.Focus()
