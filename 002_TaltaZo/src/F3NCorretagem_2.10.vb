@@ -78,10 +78,15 @@ Partial Public Class F3NCorretagem_2
         ' detection is skipped.
         If sElegeu <> "" Then GoTo L0
 
-        ' Each saved scheme is tested against the first note only. The first scheme whose note
+        ' Each saved scheme is tested against the first note, and its operation columns against the
+        ' first note that has operations. The first scheme whose note
         ' number, date and operation columns all pass is chosen.
         iCnEsq = tbEsqFUT.Rows.Count
         Dim sLinha() As String
+        Dim iPriOpe As Integer = 0
+        While iPriOpe < tbNoFoPr.Rows.Count - 1 AndAlso tbNoFoPr.Rows(iPriOpe)(7).ToString = ""
+            iPriOpe = iPriOpe + 1
+        End While
         If iCnEsq > 0 Then
             For XX = 0 To iCnEsq - 1
                 iD_Nota = tbEsqFUT.Rows(XX)(1)
@@ -141,9 +146,11 @@ Partial Public Class F3NCorretagem_2
                         sLinha = Nothing
 
                         Dim iLCnt As Integer
-                        ' Operation columns are tested on the row in column 7 of the first note,
+                        ' Operation columns are tested on the row in column 7 of the first note
+                        ' that has operations,
                         ' the same row where the save loop starts reading operations.
-                        sTexto = tbLido.Rows(CInt(tbNoFoPr.Rows(0)(7))).Item(1).ToString
+                        If tbNoFoPr.Rows(iPriOpe)(7).ToString = "" Then Continue For
+                        sTexto = tbLido.Rows(CInt(tbNoFoPr.Rows(iPriOpe)(7))).Item(1).ToString
                         sLinha = sTexto.Split(New Char() {" "c})
                         iLCnt = Split(sTexto, " ").Count
 
@@ -765,7 +772,7 @@ L0:
                 sDifere = "nao"
                 iSinal = 1
                 If LbContr.Text = "C" Then iSinal = -1
-                If Math.Abs(CDbl(TBControle.Text) + iSinal * CDbl(TBISS.Text) - CDbl(TBVrLiqNota.Text)) > 0.001 Then
+                If Not IsNumeric(TBISS.Text) OrElse Math.Abs(CDbl(TBControle.Text) + iSinal * CDbl(TBISS.Text) - CDbl(TBVrLiqNota.Text)) > 0.001 Then
                     sDifere = "sim" : sNotaOk = "nao"
                 Else
                     BoxISS.Checked = True
