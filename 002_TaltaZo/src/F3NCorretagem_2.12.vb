@@ -136,7 +136,7 @@ Partial Public Class F3NCorretagem_2
             For i = 0 To iQCa - 1
                 dgvC.Columns(i).Width = 70
             Next
-            dgvC.CurrentCell = dgvC.Rows(0).Cells(0) : dgvC.Rows(0).Selected = False 'Para preto
+            If iQCa > 0 Then : dgvC.CurrentCell = dgvC.Rows(0).Cells(0) : dgvC.Rows(0).Selected = False : End If 'Para preto
         End If
         Erase arrayDelims
     End Sub
@@ -162,9 +162,10 @@ Partial Public Class F3NCorretagem_2
             Next
             If sAchou = "sim" Then
                 If iQt > iLSele + 1 Then
-                    LBLinha.SelectedIndex = iLSele + 1
+                    Dim iAchado As Integer = iLSele
+                    LBLinha.SelectedIndex = iAchado + 1
                     LBLinha.Refresh()
-                    LBLinha.SelectedIndex = iLSele
+                    LBLinha.SelectedIndex = iAchado
                 Else
                     LBLinha.SelectedIndex = iLSele
                 End If
@@ -194,9 +195,10 @@ Partial Public Class F3NCorretagem_2
         Next
         If sAchou = "sim" Then
             If iQt > iLSele + 1 Then
-                LBLinha.SelectedIndex = iLSele + 1
+                Dim iAchado As Integer = iLSele
+                LBLinha.SelectedIndex = iAchado + 1
                 LBLinha.Refresh()
-                LBLinha.SelectedIndex = iLSele
+                LBLinha.SelectedIndex = iAchado
             Else
                 LBLinha.SelectedIndex = iLSele
             End If
