@@ -481,8 +481,8 @@ Partial Public Class F3NCorretagem_2
         Timer1.Enabled = False
         If LbEsq.Text = 1 Then
             sEmCurso = "nao"
-            ' The new scheme number is the row count of tbEsqNPr, not of tbEsqFUT.
-            iCnEsq = tbEsqNPr.Rows.Count
+            ' The new scheme number is the row count of tbEsqFUT.
+            iCnEsq = tbEsqFUT.Rows.Count
             sNoEsq = CStr(iCnEsq)
             sElegeu = sNoEsq
             ' The values must be in the column order of tbEsqFUT.
