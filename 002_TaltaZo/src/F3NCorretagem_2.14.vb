@@ -37,10 +37,9 @@ Label1: 'Entra aqui se o nome que foi colocado já existir na tabela tbCorFut
             iTotR = tbCorFut.Rows.Count
             If iTotR > 0 Then
                 For iCnt = 0 To iTotR - 1
-                    ' Mid from position 6 skips the five-character prefix "C1 - " so only the
-                    ' stored broker name is compared; this lines up only for the one-digit codes
-                    ' C1 to C9.
-                    If Mid(tbCorFut.Rows(iCnt).Item(0).ToString, 6) = sOutput Then
+                    ' Mid from just after the separator " - " skips the code prefix such as
+                    ' "C1 - " or "C10 - " so only the stored broker name is compared.
+                    If Mid(tbCorFut.Rows(iCnt).Item(0).ToString, InStr(tbCorFut.Rows(iCnt).Item(0).ToString, " - ") + 3) = sOutput Then
                         Dim usure As System.Windows.Forms.DialogResult = MessageBox.Show("Esta corretora já foi registrada: -->  " & tbCorFut.Rows(iCnt).Item(0).ToString & ControlChars.NewLine & ControlChars.NewLine & "Você quer inserir mais notas da mesma corretora?", sOutTit, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
                         If usure = DialogResult.Yes Then
                             sTboxCMF = tbCorFut.Rows(iCnt).Item(0).ToString
