@@ -282,7 +282,7 @@ Partial Public Class F3NCorretagem_2
                                 Else
                                     sMPos = tbOper2.Rows(j).Item(1).ToString : sMQtd = CStr(-1 * CInt(tbOper2.Rows(j).Item(6)))
                                     sMMer = tbOper2.Rows(j).Item(2).ToString : sMIte = tbOper2.Rows(j).Item(4).ToString
-                                    sMDtP = tbOper2.Rows(j).Item(10).ToString
+                                    sMDtV = tbOper2.Rows(j).Item(3).ToString : sMDtP = tbOper2.Rows(j).Item(10).ToString
                                     ALIMENTAR_TABELA_tbItemAti()
                                 End If
                             Else ' caso não seja igual, então passe todas as operações desta nota para a tabela de operações auxliar:
