@@ -322,6 +322,7 @@ Partial Public Class F3NCorretagem_2
                 If sMudar = "sim" Then
 
                     tbDGClon.DefaultView.Sort = "DC ASC"
+                    tbDGClon = tbDGClon.DefaultView.ToTable()
                     tbDGriFu.Clear()
 
                     iNegClon = tbDGClon.Rows.Count
