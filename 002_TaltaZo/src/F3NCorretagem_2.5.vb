@@ -203,16 +203,15 @@ Partial Public Class F3NCorretagem_2
             End If
         Next
 
-        ' When sBtnFilt is "sim", even a clean run falls into LIdent. Err.Number is then 0, so
-        ' nothing changes.
-        If sBtnFilt <> "sim" Then Exit Sub
-' A failed check and a runtime error both land here. Only a runtime error sets Err.Number, so only
-' that sets sDeuErro to "sim". A failed check leaves sDeuErro as it was, and no row is stored.
+        ' A clean run leaves here, so only a failed check or a runtime error reaches LIdent.
+        Exit Sub
+' A failed check and a runtime error both land here, and both set sDeuErro to "sim". A failed
+' check stores no row.
 LIdent:
         If Err.Number <> 0 Then 'tipo não corresponde   predomina tipagem   nao executa gravação   pula out
             Err.Clear()
-            sDeuErro = "sim"
         End If
+        sDeuErro = "sim"
 
     End Sub
 
