@@ -746,6 +746,13 @@ Partial Public Class F3NCorretagem_2
 
         srLeitor.Close()
 
+        ' A line still held from an operation is written after the last line read.
+        If conteudoObjeto <> "" Then
+            tbLido.Rows.Add(ctLin, conteudoObjeto)
+            ctLin = ctLin + 1
+            conteudoObjeto = ""
+        End If
+
         ' Writes the last note row if state 3 did not close it.
         If oArq(0) <> "" Then
             tbNoFoPr.Rows.Add(oArq)
