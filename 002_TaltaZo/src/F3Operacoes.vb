@@ -147,7 +147,7 @@ Public Class F3Operacoes
                         For k = 0 To kMaxIC
                             ' Typed letters are forced to upper case by the KeyPress handler, so
                             ' the search text is always upper case.
-                            If InStr(tbOper2.Rows(j).Item(k).ToString, sBusca) > 0 Then
+                            If InStr(tbOper2.DefaultView(j).Item(k).ToString, sBusca) > 0 Then
                                 iPos = j + 1
                                 LbAchou.Visible = True
                                 LbAchou.Text = "Localizou na" & vbCrLf & "linha " & iPos
@@ -353,6 +353,10 @@ Public Class F3Operacoes
         Else
             e.HasMorePages = False
         End If
+        fCab.Dispose()
+        fCab2.Dispose()
+        fNorm.Dispose()
+        printFont.Dispose()
     End Sub
 
 
