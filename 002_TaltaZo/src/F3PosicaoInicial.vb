@@ -114,11 +114,11 @@ Public Class F3PosicaoInicial
                 TBCdeFII.Text = Format(dCdeFII, "###,###,##0.00")
             Next i
         Else
-            TBCaVis.Text = "0.00"
-            TBVaVis.Text = "0.00"
-            TBCOpcao.Text = "0.00"
-            TBVOpcao.Text = "0.00"
-            TBCTermo.Text = "0.00"
+            TBCaVis.Text = "0,00"
+            TBVaVis.Text = "0,00"
+            TBCOpcao.Text = "0,00"
+            TBVOpcao.Text = "0,00"
+            TBCTermo.Text = "0,00"
             TBCFutur.Text = "0,00"
             TBVFutur.Text = "0,00"
             TBCdeFII.Text = "0,00"
