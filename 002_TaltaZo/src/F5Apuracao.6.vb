@@ -199,6 +199,7 @@ Partial Public Class F5Apuracao
         Dim sAchou As String     ' controle de registro encontrado no resumo
         Dim iC1 As Integer
         Dim iC As Integer
+        Dim iCRes As Integer
 
         iCC = -1
         sDsCtrl = ""
@@ -217,10 +218,10 @@ Partial Public Class F5Apuracao
                 If iC1 = iCC Then      ' verificando se mantém o mês anterior ou foi a uma mudança
 
                     sAchou = "nao"
-                    iC = tbSintCl.Rows.Count  ' quantidade de registros no resumo mensal
+                    iCRes = tbSintCl.Rows.Count  ' quantidade de registros no resumo mensal
 
-                    If iC > 0 Then
-                        For i = 0 To iC - 1
+                    If iCRes > 0 Then
+                        For i = 0 To iCRes - 1
                             If sDsCtrl = tbSintCl.Rows(i)(2).ToString Then
                                 sAchou = "sim"
                                 tbSintCl.Rows(i)(1) = CInt(tbSintCl.Rows(i)(1)) + 1
@@ -240,15 +241,15 @@ Partial Public Class F5Apuracao
                                 Next z
                                 ' Stops the search at the first summary row with the same column 2
                                 ' value.
-                                i = iC - 1     ' para finalizar "For...Next" já que achou a linha do resumo
+                                i = iCRes - 1     ' para finalizar "For...Next" já que achou a linha do resumo
                             End If
                         Next i
                     End If
 
                     If sAchou = "nao" Then
                         tbSintCl.Rows.Add(tbRealiz.Rows(ic).ItemArray)
-                        tbSintCl.Rows(iC)(0) = sM(iC1)
-                        tbSintCl.Rows(iC)(1) = "1"
+                        tbSintCl.Rows(iCRes)(0) = sM(iC1)
+                        tbSintCl.Rows(iCRes)(1) = "1"
                     End If
 
                     If ic = iCntReal - 1 Then
