@@ -352,7 +352,7 @@ Partial Public Class F5Apuracao
             End If
         Else
             ' No matching position exists, so the trade opens a new row with its net value.
-            tbPosFin.Rows.Add(sOper(1), sTpMerca, sOper(3), sOper(4), sOper(6), Format(dValOper, "###,###,##0.00"), sCv, sOper(10))
+            tbPosFin.Rows.Add(sOper(1), sTpMerca, sOper(3), sOper(4), Format(CDbl(iQtOper), "###,###,##0"), Format(dValOper, "###,###,##0.00"), sCv, If(sTpMerca = "TERMO", sDPregTe, sOper(10)))
         End If
 
 #End Region
