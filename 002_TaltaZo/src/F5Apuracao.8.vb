@@ -532,22 +532,23 @@ Partial Public Class F5Apuracao
         Dim sTx, sTt As String
         sTx = "Quantidade de páginas aproximada:  1  "
         sTt = "Quantidade de linhas:  "
+        Dim iQtdLin As Integer = If(RAnalitico.Checked = True, iCntReal, iCntReSi)
 
 
         ' Printing goes ahead only when LbConclu shows exactly this text, spaces included.
         If LbConclu.Text = "  Apuração concluida  " Then
             ' The estimate allows 67 rows on the first page and 75 on each later page. For 200
             ' rows, (200 - 67) / 75 = 1.77, which CInt rounds to 2, giving 4 pages.
-            If iCntReSi <= 67 Then
-                MsgBox(sTx & vbCrLf & vbCrLf & sTt & iCntReSi, MsgBoxStyle.Information, "Imprimindo Relação das Realizações")
+            If iQtdLin <= 67 Then
+                MsgBox(sTx & vbCrLf & vbCrLf & sTt & iQtdLin, MsgBoxStyle.Information, "Imprimindo Relação das Realizações")
             Else
-                If iCntReSi > 67 Then
+                If iQtdLin > 67 Then
                     Dim sTmp As Double
                     Dim iP As Integer
-                    sTmp = iCntReSi - 67
+                    sTmp = iQtdLin - 67
                     iP = CInt(sTmp / 75)
                     sTx = "Quantidade de páginas aproximada:  " & iP + 2 & "  "
-                    MsgBox(sTx & vbCrLf & vbCrLf & sTt & iCntReSi, MsgBoxStyle.Information, "Imprimindo Relação das Realizações")
+                    MsgBox(sTx & vbCrLf & vbCrLf & sTt & iQtdLin, MsgBoxStyle.Information, "Imprimindo Relação das Realizações")
                 End If
             End If
 
@@ -590,6 +591,7 @@ Partial Public Class F5Apuracao
         printFont1 = New Font("Arial", 12, FontStyle.Bold, GraphicsUnit.Point)
         printFont2 = New Font("Arial", 8, FontStyle.Bold, GraphicsUnit.Point)
         printFont3 = New Font("Arial", 8, FontStyle.Regular, GraphicsUnit.Point)
+        Dim sfCel As New StringFormat()
 
 
         ' The header is drawn only while iLinhasImpressas is 0, which is the first page of a job.
@@ -723,7 +725,7 @@ Partial Public Class F5Apuracao
                 End Select
 
                 e.Graphics.DrawString(sTx, printFont, Brushes.Black, _
-                  iEixoX, iEixoY, New StringFormat())
+                  iEixoX, iEixoY, sfCel)
                 X = X + 1
             Loop Until X > 10
 
@@ -747,6 +749,12 @@ Partial Public Class F5Apuracao
         Else
             e.HasMorePages = False
         End If
+
+        sfCel.Dispose()
+        printFont1.Dispose()
+        printFont2.Dispose()
+        printFont3.Dispose()
+        printFont.Dispose()
 
     End Sub
 
