@@ -187,6 +187,9 @@ Public Class F5Desempenho
                 End Select
             Next Coluna
         Next Linha
+        fontCabec.Dispose()
+        fontTituloRel.Dispose()
+        font1.Dispose()
     End Sub
 
     ''' <summary>
