@@ -99,7 +99,7 @@ Public Class F5Simular
 
         ' When tbIDevid has no rows, every box stays at 0,00.
         If iCntIDev > 0 Then
-            If i <= iCntIDev Then   'em ORDER BY DtApu há pelo menos um mês
+            If i < iCntIDev Then   'em ORDER BY DtApu há pelo menos um mês
                 TBVisC.Text = tbResulC.Rows(i).Item(2)
                 TBOpcC.Text = tbResulC.Rows(i).Item(3)
                 TBTerC.Text = tbResulC.Rows(i).Item(4)
@@ -461,6 +461,11 @@ Public Class F5Simular
             iWid2 = (iWid + 70) - POSICIONAR_O_VALOR(sTEX)
             g.DrawString(sTEX, pFontItl, Brushes.Black, iWid2, iHei + 24 * iFIni)
         Next
+
+        printFont.Dispose()
+        pFont.Dispose()
+        pFontNIt.Dispose()
+        pFontItl.Dispose()
 
         ' Each PrintPage call draws one page and then moves the counter on. HasMorePages is True
         ' only after page 1, so every job prints exactly two pages.
