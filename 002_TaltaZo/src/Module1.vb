@@ -1491,7 +1491,7 @@ RetNoZe:
                 tbItemAt.Rows.Add(tbAClone.Rows(Suu).ItemArray())
             Next Suu
             tbAClone.Clear()
-            tbItemAt.WriteXml(strFilename)
+            ds.WriteXml(strFilename)
         End If
     End Sub
     Public Function IMPORTAR_POSICAO_INICIAL() As String
@@ -1693,7 +1693,7 @@ RetPoIn:
                 If Sobrepor Then
                     File.Copy(CaminhoOrigem & ArqSelec, CaminhoDestino & "aa_Backup_de_" & ArqSelec, True)
                 Else
-                    If Not File.Exists(CaminhoDestino & ArqSelec) Then
+                    If Not File.Exists(CaminhoDestino & "aa_Backup_de_" & ArqSelec) Then
                         File.Copy(CaminhoOrigem & ArqSelec, CaminhoDestino & "aa_Backup_de_" & ArqSelec, False)
                     End If
                 End If
