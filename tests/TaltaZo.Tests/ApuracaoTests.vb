@@ -66,6 +66,17 @@ Public Class ApuracaoTests
     End Sub
 
     <Fact>
+    Public Sub Tres_vendas_do_mesmo_ativo_no_mes_somam_no_resultado()
+        BovespaTests.DuasNotas()
+        BovespaTests.Nota("1003", BovespaTests.DiaDeMarco(3), "V", "20", "520")
+        BovespaTests.Nota("1004", BovespaTests.DiaDeMarco(4), "V", "10", "260")
+        CreditosTests.ConvalidarComCreditosPagos()
+        Clicar(TaltaZo.My.MyProject.Forms.F5Apuracao.btnATUALIZAR_PLANILHAS)
+        ' 50, 20 and 10 sold at 26,00 that cost 25,00 each: 50,00 + 20,00 + 10,00.
+        Assert.Equal(80.0, CDbl(tbGIsent.Select("MReferen = 'Março'").Single()("GIsento")))
+    End Sub
+
+    <Fact>
     Public Sub Cada_aba_abre_pelo_menu_com_sua_tabela()
         Dim a = Apurar()
         Dim f = TaltaZo.My.MyProject.Forms.F1Principal

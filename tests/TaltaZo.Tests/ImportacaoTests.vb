@@ -86,6 +86,20 @@ Public Class ImportacaoTests
     End Sub
 
     <Fact>
+    Public Sub Planilha_InfoCEI_que_termina_numa_operacao_importa_todas()
+        ExercicioTests.AbrirNovo().ToolBOVESPA.PerformClick()
+        Dim n = TaltaZo.My.MyProject.Forms.F3NCorretagem
+        Dim arquivo As String = NaPastaDoExercicio("infocei.txt")
+        Dim dia As String = BovespaTests.DiaDeMarco(0) & "/03/" & Ano
+        IO.File.WriteAllText(arquivo, String.Join(vbCrLf, {"Data Negócio C/V Mercado Prazo Código Especificação do Ativo Quantidade Preço Valor Total",
+            dia & " C Mercado a Vista PETR4 PETROBRAS PN 100 25,00 2.500,00", dia & " C Mercado a Vista VALE3 VALE ON 10 60,00 600,00"}))
+        Modais.Responder(arquivo)
+        Clicar(n.btnProcurarArquivo)
+        Clicar(n.btnFiltrarDados)
+        Assert.Equal({"PETR4", "VALE3"}, tbOper2.Rows.Cast(Of DataRow)().Select(Function(r) r("Item.Ativo").ToString()).OrderBy(Function(s) s))
+    End Sub
+
+    <Fact>
     Public Sub Planilha_xls_e_recusada()
         ExercicioTests.AbrirNovo().ToolBOVESPA.PerformClick()
         Dim n = TaltaZo.My.MyProject.Forms.F3NCorretagem

@@ -36,6 +36,7 @@ Public Class MenuPrincipalTests
         f.ToolAbrir.PerformClick()
         Assert.Equal(2, Modais.Mensagens.Count)
         Assert.Contains("nenhum", f.Lb_Ex_Aberto.Text)
+        Assert.Equal("nenhum", ArqSelec)
     End Sub
 
     <Fact>
