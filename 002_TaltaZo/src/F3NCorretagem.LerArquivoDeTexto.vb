@@ -584,9 +584,9 @@ Partial Public Class F3NCorretagem
 
                             If iStep = 2 Then
                                 ' Continue Do skips the store at the end of the loop, so the held
-                                ' line is written at step 3, at the next title or at the end of the file and keeps its
-                                ' place in file order. If another operation line comes first, the
-                                ' held line is dropped.
+                                ' line is written at step 3, at the next title or at the end of the
+                                ' file and keeps its place in file order. If another operation line
+                                ' comes first, the held line is dropped.
                                 sPLA = sLine 'guardando a linha seguinte à operação.
                                 Continue Do
                             End If

@@ -147,8 +147,8 @@ Partial Public Class F3NCorretagem_2
 
                         Dim iLCnt As Integer
                         ' Operation columns are tested on the row in column 7 of the first note
-                        ' that has operations,
-                        ' the same row where the save loop starts reading operations.
+                        ' that has operations, the same row where the save loop starts reading
+                        ' operations.
                         If tbNoFoPr.Rows(iPriOpe)(7).ToString = "" Then Continue For
                         sTexto = tbLido.Rows(CInt(tbNoFoPr.Rows(iPriOpe)(7))).Item(1).ToString
                         sLinha = sTexto.Split(New Char() {" "c})
