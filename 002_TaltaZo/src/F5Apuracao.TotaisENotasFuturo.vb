@@ -18,14 +18,14 @@ Partial Public Class F5Apuracao
         dCFuturo = 0
         dVFuturo = 0
         dCdeFII = 0
-        sCaVista = Format(dCaVista, "###,###,##0.00")
-        sVaVista = Format(dVaVista, "###,###,##0.00")
-        sCOpcao = Format(dCOpcao, "###,###,##0.00")
-        sVOpcao = Format(dVOpcao, "###,###,##0.00")
-        sCTermo = Format(dCTermo, "###,###,##0.00")
-        sCFuturo = Format(dCFuturo, "###,###,##0.00")
-        sVFuturo = Format(dVFuturo, "###,###,##0.00")
-        sCdeFII = Format(dCdeFII, "###,###,##0.00")
+        sCaVista = "0,00"
+        sVaVista = "0,00"
+        sCOpcao = "0,00"
+        sVOpcao = "0,00"
+        sCTermo = "0,00"
+        sCFuturo = "0,00"
+        sVFuturo = "0,00"
+        sCdeFII = "0,00"
         sValor = ""
         iCntPosF = tbPosFin.Rows.Count
         If iCntPosF > 0 Then
