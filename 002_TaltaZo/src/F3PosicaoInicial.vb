@@ -916,9 +916,7 @@ Public Class F3PosicaoInicial
             Call PREENCHER_DataGrid()
             Call PREENCHER_TOTAIS()
             Call ORDENAR_TABELA_ITENS_ATIVOS()
-            tbPosIni.WriteXml(strFilename)
-            tbOper2.WriteXml(strFilename)
-            tbPosFin.WriteXml(strFilename)
+            Call WRITE_XML_NO_ARQUIVO()
             ' Code 4 means the file was found but held no items, and 5 means the import succeeded.
             ' Any other code reaches here only after the grid and file updates above.
             If sRpstaImport = "4" Then

@@ -55,8 +55,14 @@ Public Class DadosTests
         f.Abrir_ToolStripMenutem2.PerformClick()
         f.PosiçãoInicialToolStripMenuItem.PerformClick()
         Modais.Responder()
+        ' The file holds the whole exercise while the message is shown.
+        Dim salvo As DataSet = ds.Clone()
+        Modais.AoVerMensagem = Sub() salvo.ReadXml(ArquivoDoExercicio())
         Clicar(TaltaZo.My.MyProject.Forms.F3PosicaoInicial.btnImportarPI)
+        Modais.AoVerMensagem = Nothing
         Assert.Contains("importados com sucesso", Modais.Mensagens.Last())
+        Assert.Equal("PETR4", salvo.Tables("tbPosIni").Rows(0)("Item-Ati"))
+        Assert.Equal(tbDtExer.Rows.Count, salvo.Tables("tbDtExer").Rows.Count)
         Assert.Equal("PETR4", tbPosIni.Rows(0)("Item-Ati"))
         Assert.Equal("100", tbPosIni.Rows(0)("Quantida"))
     End Sub

@@ -7,6 +7,8 @@ Imports System.Reflection
 Public Module Modais
     ''' <summary>The texts of the message boxes answered since the last Responder.</summary>
     Public ReadOnly Mensagens As New List(Of String)
+    ''' <summary>Run when a message box is seen, before it is answered.</summary>
+    Public AoVerMensagem As Action
     Private ReadOnly respostas As New Queue(Of Object)
     Private ReadOnly vistas As New Dictionary(Of Form, Object)
     Private WithEvents relogio As Timer
@@ -62,6 +64,7 @@ Public Module Modais
             vistas(f) = Nothing
             If f.GetType().Name = "MessageBoxForm" Then
                 Mensagens.Add(CStr(Campo(f, "msgbox_text")))
+                If AoVerMensagem IsNot Nothing Then AoVerMensagem()
                 f.DialogResult = Proxima(DialogResult.OK)
             ElseIf dono IsNot Nothing Then
                 f.DialogResult = DialogResult.OK
