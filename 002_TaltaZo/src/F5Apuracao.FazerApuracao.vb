@@ -190,9 +190,8 @@ NãoConsist:
             End If                      ' abortar se a data da 1ª. operação é maior do que a Data Limite da apuração
 
         Else            ' não há operações
-            ' With no operations, the final carried losses start as the initial ones and the final
-            ' position repeats the initial one.
-            tbLPrejF.Rows.Add(tbLPrejI.Rows(0)(0).ToString, tbLPrejI.Rows(0)(1).ToString, tbLPrejI.Rows(0)(2).ToString)
+            ' With no operations, the final position repeats the initial one. The final carried
+            ' losses are added with the totals, like those of a run with operations.
             tbCartei.Rows.Add("   -   ", "", "", "", "", "", "", "")
 
             iCntPI = tbPosIni.Rows.Count

@@ -87,6 +87,7 @@ Public Class DadosTests
         f.ToolCarteira.PerformClick()
         Clicar(TaltaZo.My.MyProject.Forms.F5Apuracao.btnATUALIZAR_PLANILHAS)
         TaltaZo.My.MyProject.Forms.F5Apuracao.Close()
+        Assert.Equal(1, tbLPrejF.Rows.Count)
         Dim final As String() = tbLPrejF.Rows(0).ItemArray.Take(3).Select(Function(v) v.ToString()).ToArray()
         f.Fechar_ToolStripMenuItem.PerformClick()
 
