@@ -86,6 +86,9 @@ Partial Public Class F3NCorretagem
             End If
         End If
 
+        ' Any runtime error from here on jumps to L3, which names the note being processed. Normal
+        ' completion also reaches L3, with Err.Number at 0.
+        Err.Clear() : On Error GoTo L3
         iFltNotz = 0
         LIMPAR_FORMULARIO()
         If ALIMENTAR_TABELA_tbLido_E_tbNoFoPr("sim") = "abortar" Then
@@ -1610,6 +1613,7 @@ Proxima_Folha:
             CBoxNNot.DroppedDown = True
         End If
 
+L3:
         If Err.Number <> 0 Then
             Err.Clear()
             MsgBox("FILTRAGEM INTERROMPIDA NA NOTA DE Nº " + sNNota + vbCrLf + _

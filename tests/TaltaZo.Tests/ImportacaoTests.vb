@@ -61,6 +61,12 @@ Public Class ImportacaoTests
         Assert.Equal({"C", "VISTA", "PETROBRAS PN", "100", "-2.500,00"}, {op("CV"), op("Mercado"), op("Item.Ativo"), op("Quantidade"), op("Vr.Operação")})
         Assert.Equal("0100", BCcl.DK2(op(12).ToString() & ";1001"))
         Assert.Equal("100", BovespaTests.Quantidade("PETROBRAS PN"))
+
+        ' A last page cut short while copying stops the filtering with its message.
+        IO.File.AppendAllText(NaPastaDoExercicio("notas.txt"), vbCrLf & "NOTA DE CORRETAGEM" & vbCrLf & "NR. NOTA FOLHA DATA PREGAO")
+        Modais.Responder()
+        Clicar(n.btnFiltrarDados)
+        Assert.Contains("FILTRAGEM INTERROMPIDA", Modais.Mensagens.Single())
     End Sub
 
     <Fact>
