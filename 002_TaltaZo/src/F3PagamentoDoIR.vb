@@ -218,6 +218,7 @@ Public Class F3PagamentoDoIR
     ''' Clicking a month loads its stored amounts into the boxes for editing.
     ''' </summary>
     Private Sub DGV_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DGV.SelectionChanged
+        If DGV.CurrentRow Is Nothing Then Exit Sub
         Dim i As Integer = DGV.CurrentRow.Index
         If DGV.CurrentCell IsNot DGV.Rows(i).Cells(0) Then DGV.CurrentCell = DGV.Rows(i).Cells(0)
         TBMes.Text = tbIRPago.Rows(i).Item(0).ToString
