@@ -59,7 +59,6 @@ Public Class DadosTests
         Dim salvo As DataSet = ds.Clone()
         Modais.AoVerMensagem = Sub() salvo.ReadXml(ArquivoDoExercicio())
         Clicar(TaltaZo.My.MyProject.Forms.F3PosicaoInicial.btnImportarPI)
-        Modais.AoVerMensagem = Nothing
         Assert.Contains("importados com sucesso", Modais.Mensagens.Last())
         Assert.Equal("PETR4", salvo.Tables("tbPosIni").Rows(0)("Item-Ati"))
         Assert.Equal(tbDtExer.Rows.Count, salvo.Tables("tbDtExer").Rows.Count)

@@ -7,7 +7,7 @@ Imports System.Reflection
 Public Module Modais
     ''' <summary>The texts of the message boxes answered since the last Responder.</summary>
     Public ReadOnly Mensagens As New List(Of String)
-    ''' <summary>Run when a message box is seen, before it is answered.</summary>
+    ''' <summary>Run when a message box is seen, before it is answered. Responder clears it.</summary>
     Public AoVerMensagem As Action
     Private ReadOnly respostas As New Queue(Of Object)
     Private ReadOnly vistas As New Dictionary(Of Form, Object)
@@ -19,7 +19,7 @@ Public Module Modais
     ''' gets OK, an InputBox is cancelled and a dialog gets OK as it stands.
     ''' </summary>
     Public Sub Responder(ParamArray r() As Object)
-        Mensagens.Clear() : respostas.Clear()
+        Mensagens.Clear() : respostas.Clear() : AoVerMensagem = Nothing
         For Each x In r : respostas.Enqueue(x) : Next
         If relogio Is Nothing Then
             relogio = New Timer With {.Interval = 50}
